@@ -1,0 +1,10 @@
+#!/usr/bin/env bash
+# Builds every project of the suite (one a line); the test project references the libraries it tests.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+for proj in \
+  006_MyResources/src/App.vbproj \
+  tests/Tests.vbproj
+do
+  dotnet build "$proj" -nologo -v q -clp:ErrorsOnly
+done
