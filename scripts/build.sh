@@ -4,6 +4,8 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 for proj in \
   006_MyResources/src/App.vbproj \
+  003_ReminderSVR/src/ReminderSVR.vbproj \
+  002_ReminderSVRConfig/src/ReminderSVRConfig.vbproj \
   tests/Tests.vbproj
 do
   dotnet build "$proj" -nologo -v q -clp:ErrorsOnly

@@ -180,6 +180,7 @@ Partial Class Form1
         '
         Me.txtSMTP_PORT.DataBindings.Add(New System.Windows.Forms.Binding("Value", Me.MyConfigBindingSource, "smtp_port", True))
         Me.txtSMTP_PORT.Location = New System.Drawing.Point(137, 68)
+        Me.txtSMTP_PORT.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
         Me.txtSMTP_PORT.Name = "txtSMTP_PORT"
         Me.txtSMTP_PORT.Size = New System.Drawing.Size(74, 20)
         Me.txtSMTP_PORT.TabIndex = 28
@@ -187,7 +188,7 @@ Partial Class Form1
         'chkSMTP_SSL
         '
         Me.chkSMTP_SSL.AutoSize = True
-        Me.chkSMTP_SSL.DataBindings.Add(New System.Windows.Forms.Binding("CheckState", Me.MyConfigBindingSource, "smtp_ssl", True))
+        Me.chkSMTP_SSL.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.MyConfigBindingSource, "smtp_ssl", True))
         Me.chkSMTP_SSL.Location = New System.Drawing.Point(319, 43)
         Me.chkSMTP_SSL.Name = "chkSMTP_SSL"
         Me.chkSMTP_SSL.Size = New System.Drawing.Size(46, 17)

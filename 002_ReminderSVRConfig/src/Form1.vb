@@ -179,6 +179,16 @@ Public Class Form1
         EstatDelServei()
     End Sub
 
+    Private Sub btnInstalar_Click(sender As Object, e As EventArgs) Handles btnInstalar.Click
+        InstalarServicio()
+        EstatDelServei()
+    End Sub
+
+    Private Sub btnDesinstalar_Click(sender As Object, e As EventArgs) Handles btnDesinstalar.Click
+        InstalarServicio(True)
+        EstatDelServei()
+    End Sub
+
     Private Sub btnSMTPCheck_Click(sender As Object, e As EventArgs) Handles btnSMTPCheck.Click
         Cursor = Cursors.WaitCursor
         Try

@@ -20,6 +20,14 @@ Partial Class Service1
     Shared Sub Main()
         Dim ServicesToRun() As System.ServiceProcess.ServiceBase
 
+        ' "/install" and "/uninstall" register and unregister the service (ProjectInstaller), as InstallUtil does.
+        Dim args = Environment.GetCommandLineArgs
+        If args.Length > 1 AndAlso (args(1) = "/install" OrElse args(1) = "/uninstall") Then
+            Dim exe = Reflection.Assembly.GetExecutingAssembly.Location
+            System.Configuration.Install.ManagedInstallerClass.InstallHelper(If(args(1) = "/install", {exe}, {"/u", exe}))
+            Return
+        End If
+
         ' More than one NT Service may run within the same process. To add
         ' another service to this process, change the following line to
         ' create a second service object. For example,
@@ -40,7 +48,7 @@ Partial Class Service1
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         components = New System.ComponentModel.Container()
-        Me.ServiceName = "Service1"
+        Me.ServiceName = "ReminderSVR"
     End Sub
 
 End Class
