@@ -19,16 +19,14 @@ Public Class ReminderFixture
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", "/tmp/reminder/xdg")
         Environment.SetEnvironmentVariable("DISPLAY", ":61")
         If Exe <> GetType(MyConfig).Assembly.Location Then File.Copy(GetType(MyConfig).Assembly.Location, Exe, True)
-        If Not File.Exists("/tmp/.X11-unix/X61") Then xvfb = Process.Start("Xvfb", ":61 -screen 0 1024x768x24")
-        For i = 1 To 50
-            If File.Exists("/tmp/.X11-unix/X61") Then Exit For
-            Thread.Sleep(100)
-        Next
+        ' Xvfb writes the display's number once it is ready, and nothing when :61 is already served.
+        xvfb = Process.Start(New ProcessStartInfo("Xvfb", ":61 -screen 0 1024x768x24 -displayfd 1") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        If xvfb.StandardOutput.ReadLine() Is Nothing Then xvfb = Nothing
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", xdg)
-        If xvfb IsNot Nothing Then xvfb.Kill()
+        If xvfb IsNot Nothing Then Process.Start("kill", xvfb.Id.ToString).WaitForExit() : xvfb.WaitForExit()
         If Exe <> GetType(MyConfig).Assembly.Location Then File.Delete(Exe)
     End Sub
 End Class
