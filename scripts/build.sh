@@ -4,6 +4,7 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 for proj in \
   006_MyResources/src/App.vbproj \
+  007_AppExterns/src/AppExterns.vbproj \
   tests/Tests.vbproj
 do
   dotnet build "$proj" -nologo -v q -clp:ErrorsOnly

@@ -2,7 +2,29 @@ Imports Microsoft.AspNet.Identity
 Imports Microsoft.AspNet.Identity.EntityFramework
 Imports Microsoft.AspNet.Identity.Owin
 Imports Microsoft.Owin
+Imports System.Net.Mail
 Imports System.Threading.Tasks
+
+' Envía los correos del administrador de usuario con el servidor SMTP de system.net/mailSettings (web.config).
+Public Class EmailService
+    Implements IIdentityMessageService
+
+    Public Function SendAsync(message As IdentityMessage) As Task Implements IIdentityMessageService.SendAsync
+        ' El remitente es el "from" de mailSettings.
+        Dim mail = New MailMessage() With {.Subject = message.Subject, .Body = message.Body}
+        mail.To.Add(message.Destination)
+        Return New SmtpClient().SendMailAsync(mail)
+    End Function
+End Class
+
+' Los SMS del administrador de usuario: no hay pasarela de SMS, el mensaje no se envía.
+Public Class SmsService
+    Implements IIdentityMessageService
+
+    Public Function SendAsync(message As IdentityMessage) As Task Implements IIdentityMessageService.SendAsync
+        Return Task.FromResult(0)
+    End Function
+End Class
 
 ' Configure el administrador de usuario de aplicación que se usa en esta aplicación. UserManager se define en ASP.NET Identity y se usa en la aplicación.
 Public Class ApplicationUserManager

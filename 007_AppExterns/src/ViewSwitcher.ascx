@@ -1,0 +1,2 @@
+<%@ Control Language="VB" %>
+<div id="viewSwitcher">Vista para móviles</div>
