@@ -81,9 +81,9 @@ http {
   }
 }
 CONF
-  (cd "$dir" && PATH="$root/stubs:$PATH" MONO_IOMAP=all setsid bash -c \
-    'echo $$ > fastcgi.pid; exec fastcgi-mono-server4 --applications=/:"$0" --socket=tcp:127.0.0.1:"$1" --printlog' \
-    "$site" "$fport" > "$dir/fastcgi.log" 2>&1 < /dev/null &)
+  PATH="$root/stubs:$PATH" MONO_IOMAP=all setsid bash -c 'cd "$2" && echo $$ > fastcgi.pid &&
+    exec fastcgi-mono-server4 --applications=/:"$0" --socket=tcp:127.0.0.1:"$1" --printlog' \
+    "$site" "$fport" "$dir" > "$dir/fastcgi.log" 2>&1 < /dev/null &
   nginx -p "$dir" -c "$dir/nginx.conf" -e "$dir/nginx-error.log" || fail "nginx did not start"
   for _ in $(seq 300); do
     answers "$port" && exit 0
