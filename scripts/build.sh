@@ -6,6 +6,7 @@ for proj in \
   006_MyResources/src/App.vbproj \
   003_ReminderSVR/src/ReminderSVR.vbproj \
   002_ReminderSVRConfig/src/ReminderSVRConfig.vbproj \
+  007_AppExterns/src/AppExterns.vbproj \
   tests/Tests.vbproj
 do
   dotnet build "$proj" -nologo -v q -clp:ErrorsOnly
