@@ -1,5 +1,8 @@
 Imports System.Runtime.Serialization
 
+' The Reformes service sends these types; its clients expect them in the Reformes contract namespace.
+<Assembly: ContractNamespace("http://schemas.datacontract.org/2004/07/Reformes", ClrNamespace:="AppGestio")>
+
 ''' <summary>
 ''' Enum values travel by member name, so renaming one changes the wire format.
 ''' </summary>

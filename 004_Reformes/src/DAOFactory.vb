@@ -134,7 +134,7 @@ Friend NotInheritable Class DAOFactory
         Dim dt As DataTable
 
         Try
-            dt = GetTable("SELECT * FROM dbo.CONFIGURACIONS Where Opcio Like 'rem_%'")
+            dt = GetTable("SELECT * FROM dbo.CONFIGURACIO Where Opcio Like 'rem_%'")
             If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                 For Each oRow As DataRow In dt.Rows
                     Try
@@ -157,7 +157,7 @@ Friend NotInheritable Class DAOFactory
     Public Shared Function SetConfiguracioReminder(ByVal oLista As List(Of Configuracio)) As Boolean
 
         Try
-            ExecuteNonQuery("DELETE FROM dbo.CONFIGURACIONS Where Opcio Like 'rem_%'")
+            ExecuteNonQuery("DELETE FROM dbo.CONFIGURACIO Where Opcio Like 'rem_%'")
         Catch ex As Exception
 
         End Try
@@ -168,7 +168,7 @@ Friend NotInheritable Class DAOFactory
                 Dim oCmd As SqlCommand = GetCommand()
                 Dim i As Integer = 0
                 For Each oConfiguracio As Configuracio In oLista
-                    oBuilder.AppendFormat("INSERT INTO dbo.CONFIGURACIONS (UsuariId, Opcio, Valor) VALUES (-1, @opcio{0}, @valor{0});", i)
+                    oBuilder.AppendFormat("INSERT INTO dbo.CONFIGURACIO (UsuariId, Opcio, Valor) VALUES (-1, @opcio{0}, @valor{0});", i)
                     oCmd.Parameters.AddWithValue("@opcio" & i, If(oConfiguracio.Opcio, ""))
                     oCmd.Parameters.AddWithValue("@valor" & i, If(oConfiguracio.Valor, ""))
                     i += 1
@@ -258,10 +258,10 @@ Friend NotInheritable Class DAOFactory
                 Try
                     Dim oCmd As SqlCommand = GetCommand()
                     If oConfiguracio.TipusAvis = EnumTipusAvis.Client Then
-                        oCmd.CommandText = String.Format("UPDATE COBRAMENTS SET UltimaReclamacio=GETDATE(), Enviat={0}, Missatge=@missatge WHERE idTransaccio=@id",
+                        oCmd.CommandText = String.Format("UPDATE COBRAMENTS SET UltimaReclamacio=GETDATE(), Enviat={0}, Missatge=@missatge WHERE Id=@id",
                                                   If(CBool(oConfiguracio.Enviat), "1", "0"))
                     Else
-                        oCmd.CommandText = String.Format("UPDATE PAGAMENTS SET UltimaReclamacio=GETDATE(), Enviat={0}, Missatge=@missatge WHERE idTransaccio=@id",
+                        oCmd.CommandText = String.Format("UPDATE PAGAMENTS SET UltimaReclamacio=GETDATE(), Enviat={0}, Missatge=@missatge WHERE Id=@id",
                                                     If(CBool(oConfiguracio.Enviat), "1", "0"))
 
                     End If
