@@ -5,6 +5,7 @@ cd "$(dirname "$0")/.."
 for proj in \
   006_MyResources/src/App.vbproj \
   007_AppExterns/src/AppExterns.vbproj \
+  001_AppGestio/src/AppGestio.vbproj \
   tests/Tests.vbproj
 do
   dotnet build "$proj" -nologo -v q -clp:ErrorsOnly

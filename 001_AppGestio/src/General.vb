@@ -367,6 +367,10 @@ Public Class General
     Public Shared Function GetfacturesList(idClient As Int32) As List(Of FacturaCli)
         Return ctx.FACTURES_CLI.Where(Function(x) x.Client IsNot Nothing AndAlso x.Client.ClientId = idClient).ToList
     End Function
+    Public Shared Function GetfacturesList(DataInicial As Date, DataFinal As Date) As List(Of FacturaCli)
+        Dim DataIni As Date = DataInicial.Date, DataFi As Date = DataFinal.Date.AddDays(1)
+        Return ctx.FACTURES_CLI.Where(Function(x) x.Data >= DataIni AndAlso x.Data < DataFi).ToList
+    End Function
     Public Shared Function GetFacturaCliById(facturaCliID As Long) As FacturaCli
         Return ctx.FACTURES_CLI.FirstOrDefault(Function(x) x.FacturaCliId = facturaCliID)
 
@@ -640,6 +644,10 @@ Public Class General
     End Function
     Public Shared Function GetfacturesProList(idProveidor As Int32) As List(Of FacturaPro)
         Return ctx.FACTURES_PRO.Where(Function(x) x.Proveidor IsNot Nothing AndAlso x.Proveidor.ProveidorId = idProveidor).ToList
+    End Function
+    Public Shared Function GetfacturesProList(DataInicial As Date, DataFinal As Date) As List(Of FacturaPro)
+        Dim DataIni As Date = DataInicial.Date, DataFi As Date = DataFinal.Date.AddDays(1)
+        Return ctx.FACTURES_PRO.Where(Function(x) x.Data >= DataIni AndAlso x.Data < DataFi).ToList
     End Function
     Public Shared Function GetFacturaProById(facturaProID As Long) As FacturaPro
         Return ctx.FACTURES_PRO.FirstOrDefault(Function(x) x.FacturaProId = facturaProID)

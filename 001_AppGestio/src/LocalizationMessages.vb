@@ -9,29 +9,29 @@ Public Class LocalizationMessages
     ''' </summary>
     Public Shared Function LocalizationMsgStrings(oTipus As EnumMessageTypes) As String
         Select Case oTipus
-            Case EnumMessageTypes.ErrDuplicateUserName
-                Return My.Resources.Recursos.err_DuplicateUserName
-            Case EnumMessageTypes.ErrDuplicateEmail
-                Return My.Resources.Recursos.err_DuplicateEmail
-            Case EnumMessageTypes.ErrInvalidPassword
-                Return My.Resources.Recursos.err_InvalidPassword
-            Case EnumMessageTypes.ErrInvalidEmail
-                Return My.Resources.Recursos.err_InvalidEmail
-            Case EnumMessageTypes.ErrInvalidAnswer
-                Return My.Resources.Recursos.err_InvalidAnswer
-            Case EnumMessageTypes.ErrInvalidQuestion
-                Return My.Resources.Recursos.err_InvalidQuestion
-            Case EnumMessageTypes.ErrInvalidUsername
-                Return My.Resources.Recursos.err_InvalidUserName
-            Case EnumMessageTypes.ErrProviderError
-                Return My.Resources.Recursos.err_ProviderError
-            Case EnumMessageTypes.ErrUserRejected
-                Return My.Resources.Recursos.err_UserRejected
-            Case EnumMessageTypes.ErrMemberGeneric
-                Return My.Resources.Recursos.err_MemberGeneric
+            Case EnumMessageTypes.err_DuplicateUserName
+                Return Recursos.err_DuplicateUserName
+            Case EnumMessageTypes.err_DuplicateEmail
+                Return Recursos.err_DuplicateEmail
+            Case EnumMessageTypes.err_InvalidPassword
+                Return Recursos.err_InvalidPassword
+            Case EnumMessageTypes.err_InvalidEmail
+                Return Recursos.err_InvalidEmail
+            Case EnumMessageTypes.err_InvalidAnswer
+                Return Recursos.err_InvalidAnswer
+            Case EnumMessageTypes.err_InvalidQuestion
+                Return Recursos.err_InvalidQuestion
+            Case EnumMessageTypes.err_InvalidUsername
+                Return Recursos.err_InvalidUserName
+            Case EnumMessageTypes.err_ProviderError
+                Return Recursos.err_ProviderError
+            Case EnumMessageTypes.err_UserRejected
+                Return Recursos.err_UserRejected
+            Case EnumMessageTypes.err_MemberGeneric
+                Return Recursos.err_MemberGeneric
             ' This covers any enum value not listed above.
             Case Else
-                Return My.Resources.Recursos.err_desconocido
+                Return Recursos.err_desconocido
         End Select
     End Function
 

@@ -171,7 +171,7 @@ Namespace ModelLayer
     <DataContract> _
     <Table("FACTURAS_PRO_LIN")> _
     Public Class FacturaProLin
-        Inherits AppGestio.Linia
+        Inherits AppGestio.ModelLayer.Linia
 
 
         ''' <summary>
@@ -198,7 +198,7 @@ Namespace ModelLayer
     <DataContract()> _
    <Table("PAGAMENTS")> _
    Public Class Pagament
-        Inherits AppGestio.Transaccio
+        Inherits AppGestio.ModelLayer.Transaccio
 
         <DataMember()> _
         Public Property ProveidorId As Long
@@ -237,7 +237,7 @@ Namespace ModelLayer
     <DataContract()> _
     <Table("PROVEIDORS")> _
     Public Class Proveidor
-        Inherits AppGestio.Persona
+        Inherits AppGestio.ModelLayer.Persona
 
         ''' <summary>
         ''' Only FacturaPros is created here. Pagaments stays Nothing on a new instance until it is
