@@ -6,6 +6,7 @@ for proj in \
   006_MyResources/src/App.vbproj \
   007_AppExterns/src/AppExterns.vbproj \
   001_AppGestio/src/AppGestio.vbproj \
+  004_Reformes/src/Reformes.vbproj \
   tests/Tests.vbproj
 do
   dotnet build "$proj" -nologo -v q -clp:ErrorsOnly
