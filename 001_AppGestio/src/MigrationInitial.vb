@@ -8,14 +8,15 @@ Imports AppGestio.ModelLayer
 Public Class MigrationInitial
 
     ''' <summary>
-    ''' Each set uses AddOrUpdate keyed on its id, so a second run updates the rows with those ids
-    ''' instead of adding copies. Both quotes belong to client 1 and use articles 1 to 3 seeded
+    ''' Each set uses AddOrUpdate keyed on its id, articles on their name since the database gives
+    ''' their ids, so a second run updates those rows instead of adding copies. Both quotes belong
+    ''' to client 1 and use articles 1 to 3 seeded
     ''' above. Quote dates are Now minus 15 and minus 2 days, so every run moves them relative to
     ''' that run.
     ''' </summary>
     Public Shared Sub AddInitialDate(ByVal context As AppGestio.DataLayer.ServiceWCFContext)
         'Generem el contingut dels diferents articles inicials
-        context.ARTICLES.AddOrUpdate(Function(c) c.ArticleId,
+        context.ARTICLES.AddOrUpdate(Function(c) c.Nom,
             New Article() With {.ArticleId = 0, .Nom = "Artícle Generic", .Preu = 0, .Unitats = ""},
             New Article() With {.ArticleId = 1, .Nom = "Rajoles RX25 20cm x 20 cm", .Preu = 12.5, .Unitats = "m2"},
             New Article() With {.ArticleId = 2, .Nom = "Sanefa RX25 7cm x 20 cm", .Preu = 6.0, .Unitats = "m"},

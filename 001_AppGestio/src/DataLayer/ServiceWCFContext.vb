@@ -25,6 +25,9 @@ Public Class ServiceWCFContext
         ' Tables take the class names unpluralised, so Client maps to a table named Client, not
         ' Clients.
         modelBuilder.Conventions.Remove(Of System.Data.Entity.ModelConfiguration.Conventions.PluralizingTableNameConvention)()
+        ' DateTime2 columns as MariaDB's datetime(6) (stubs/MySqlEF).
+        modelBuilder.Conventions.Remove(Of System.Data.Entity.ModelConfiguration.Conventions.ColumnAttributeConvention)()
+        modelBuilder.Conventions.Add(New MySqlEF.DateTime2ColumnAttributeConvention())
         ' Every customer invoice needs a client. Deleting a client that still has invoices is
         ' refused rather than deleting the invoices with it.
         modelBuilder.Entity(Of FacturaCli).HasRequired(Function(f) f.Client).WithMany(Function(c) c.FacturaClis).HasForeignKey(Of Long)(Function(f) f.ClientId).WillCascadeOnDelete(False)

@@ -1,0 +1,1 @@
+<%@ Application Codebehind="Global.asax.vb" Inherits="AppGestio.MvcApplication" Language="VB" %>

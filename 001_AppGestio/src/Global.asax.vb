@@ -1,0 +1,20 @@
+Imports System.Data.Entity
+Imports System.Web.Routing
+Imports AppGestio.DataLayer
+
+Public Class MvcApplication
+    Inherits System.Web.HttpApplication
+
+    ''' <summary>
+    ''' Routes {controller}/{action}/{id}, Home/Index by default. The database is brought to the last migration, with
+    ''' Migrations.Configuration's Seed, as the site starts.
+    ''' </summary>
+    Sub Application_Start()
+        RouteTable.Routes.IgnoreRoute("{resource}.axd/{*pathInfo}")
+        RouteTable.Routes.MapRoute("Default", "{controller}/{action}/{id}", New With {.controller = "Home", .action = "Index", .id = UrlParameter.Optional})
+
+        Database.SetInitializer(New MigrateDatabaseToLatestVersion(Of ServiceWCFContext, Migrations.Configuration)())
+        General.ctx.Database.Initialize(False)
+    End Sub
+
+End Class
