@@ -7,6 +7,7 @@ for proj in \
   003_ReminderSVR/src/ReminderSVR.vbproj \
   002_ReminderSVRConfig/src/ReminderSVRConfig.vbproj \
   007_AppExterns/src/AppExterns.vbproj \
+  001_AppGestio/src/AppGestio.vbproj \
   tests/Tests.vbproj
 do
   dotnet build "$proj" -nologo -v q -clp:ErrorsOnly
