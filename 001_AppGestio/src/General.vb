@@ -10,8 +10,15 @@ Public Class General
 
 #End Region
 
+    ''' <summary>
+    ''' Finds the user named Usuari.NomUsuari whose password is Usuari.Contrassenya; on a match Usuari becomes
+    ''' the stored user.
+    ''' </summary>
     Public Shared Function Login(ByRef Usuari As Usuari) As Boolean
-
+        Dim usu As Usuari = GetUsuariByName(Usuari.NomUsuari)
+        If usu Is Nothing OrElse usu.Contrassenya <> Usuari.Contrassenya Then Return False
+        Usuari = usu
+        Return True
     End Function
 
 #Region "Usuaris"

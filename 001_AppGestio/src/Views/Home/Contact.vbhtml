@@ -1,0 +1,6 @@
+@Code
+    ViewData("Title") = "Contact"
+End Code
+
+<h2>@ViewData("Title")</h2>
+<p>@ViewData("Message")</p>
