@@ -3,7 +3,7 @@
 ' registers services with can't be had here. InstallHelper registers (or with "/u" unregisters) each
 ' ServiceInstaller of the assembly's RunInstaller classes with the service-manager stand-in of
 ' stubs/ServiceController.vb: a file named after the service, holding the assembly's path, in its folder;
-' unregistering stops the service first (TERM to the pid of its lock file).
+' unregistering stops the service first (TERM to the pid of its lock file) and waits for it to stop.
 Imports System.ComponentModel
 Imports System.IO
 
@@ -21,6 +21,11 @@ Namespace Global.System.Configuration.Install
                     Else
                         ' As on Windows, a running service is stopped before it is removed.
                         If File.Exists(lock) Then Process.Start("kill", "-TERM " & File.ReadAllText(lock).Trim).WaitForExit()
+                        ' mono-service removes the lock once OnStop has returned.
+                        Dim fi = Now.AddSeconds(30)
+                        While File.Exists(lock) AndAlso Now < fi
+                            Threading.Thread.Sleep(100)
+                        End While
                         File.Delete(Path.Combine(dir, si.ServiceName))
                     End If
                 Next
