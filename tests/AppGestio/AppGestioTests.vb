@@ -1,0 +1,178 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Http
+Imports System.Text.RegularExpressions
+Imports MySql.Data.MySqlClient
+Imports Xunit
+
+''' <summary>
+''' Starts MariaDB and the AppGestio site on port 8202 (its first start makes the database); the tests use the site
+''' as a browser does and look at the rows in the shared dbo database, where other parts add rows of their own.
+''' </summary>
+Public Class AppGestioSite
+    Implements IDisposable
+
+    Public Const Url As String = "http://127.0.0.1:8202"
+    Public ReadOnly Root As String = FindRoot()
+    Private ReadOnly CnnStr As String
+
+    Public Sub New()
+        Run("bash stubs/mariadb.sh start")
+        Start()
+        CnnStr = XDocument.Load(Path.Combine(Root, "001_AppGestio/src/web.config")).Descendants("add").
+            First(Function(a) a.@name = "BaseDadesCnn").@connectionString
+    End Sub
+
+    Public Sub Start()
+        Run("bash scripts/site.sh start appgestio-test 001_AppGestio/src 8202")
+    End Sub
+
+    Public Sub [Stop]()
+        Run("bash scripts/site.sh stop appgestio-test")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        [Stop]()
+    End Sub
+
+    Private Shared Function FindRoot() As String
+        Dim dir = AppDomain.CurrentDomain.BaseDirectory
+        Do Until File.Exists(Path.Combine(dir, "stubs/mariadb.sh"))
+            dir = Path.GetDirectoryName(dir.TrimEnd("/"c))
+        Loop
+        Return dir
+    End Function
+
+    Private Sub Run(ByVal command As String)
+        Dim p = Process.Start(New ProcessStartInfo("bash", "-c """ & command & """") With {.WorkingDirectory = Root, .UseShellExecute = False})
+        p.WaitForExit()
+        If p.ExitCode <> 0 Then Throw New Exception(command & " failed")
+    End Sub
+
+    ''' <summary>Runs one statement with @p0, @p1... and returns its first value.</summary>
+    Public Function Sql(ByVal text As String, ParamArray values() As Object) As Object
+        Using cnn As New MySqlConnection(CnnStr)
+            cnn.Open()
+            Dim cmd As New MySqlCommand(text, cnn)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>A browser of its own: cookies kept, redirects not followed.</summary>
+    Public Function Browser() As HttpClient
+        Return New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False, .CookieContainer = New CookieContainer()}) With {.BaseAddress = New Uri(Url)}
+    End Function
+
+    ''' <summary>Posts the form of the page at formPage, with its anti-forgery token and these fields.</summary>
+    Public Function PostForm(ByVal browser As HttpClient, ByVal formPage As String, ByVal action As String, ParamArray fields() As String) As HttpResponseMessage
+        Dim page = browser.GetStringAsync(formPage).Result
+        Dim values As New Dictionary(Of String, String) From {
+            {"__RequestVerificationToken", Regex.Match(page, "name=""__RequestVerificationToken"" type=""hidden"" value=""([^""]+)""").Groups(1).Value}}
+        For i = 0 To fields.Length - 1 Step 2
+            values(fields(i)) = fields(i + 1)
+        Next
+        Return browser.PostAsync(action, New FormUrlEncodedContent(values)).Result
+    End Function
+
+    ''' <summary>A user of type UsuariComu with a name no other row holds; returns the name.</summary>
+    Public Function NewUser(ByVal password As String) As String
+        Dim name = "u" & Guid.NewGuid().ToString("N").Substring(0, 12)
+        Sql("INSERT INTO USUARIS (NomUsuari, Nom, Contrassenya, Tipus, Estat) VALUES (@p0, @p0, @p1, 0, 0)", name, password)
+        Return name
+    End Function
+
+End Class
+
+Public Class AppGestioTests
+    Implements IClassFixture(Of AppGestioSite)
+
+    Private ReadOnly Site As AppGestioSite
+
+    Public Sub New(ByVal site As AppGestioSite)
+        Me.Site = site
+    End Sub
+
+    Private Function SeedCounts() As String
+        Return String.Join(",", {
+            Site.Sql("SELECT COUNT(*) FROM __MigrationHistory WHERE MigrationId IN ('201412152004514_Initial', '201501071953075_001_dates', '201501071959303_002_dates2', '201501092024338_documents')"),
+            Site.Sql("SELECT COUNT(*) FROM CLIENTS WHERE NIF IN ('00000001A', '00000002B', '00000003C')"),
+            Site.Sql("SELECT COUNT(*) FROM ARTICLES WHERE Nom IN ('Artícle Generic', 'Rajoles RX25 20cm x 20 cm', 'Sanefa RX25 7cm x 20 cm', 'Pintura Anti-humitat')"),
+            Site.Sql("SELECT COUNT(*) FROM PRESSUPOSTOS_LIN l JOIN ARTICLES a ON a.ArticleId = l.ArticleId WHERE l.PressupostId IN (1, 2) AND a.Nom = l.Descripcio"),
+            Site.Sql("SELECT COUNT(*) FROM PROVEIDORS WHERE NIF IN ('B00000001', 'A00000002', 'B00000003')")})
+    End Function
+
+    <Fact>
+    Public Sub Start_MigrationsAndSeedMakeTheSampleRows_AndAnotherStartAddsNone()
+        Assert.Equal("4,3,4,3,3", SeedCounts())
+        Assert.Equal("Pintar despatx", Site.Sql("SELECT Descripcio FROM PRESSUPOSTOS WHERE PressupostId = 2"))
+        Site.Stop()
+        Site.Start()
+        Assert.Equal("4,3,4,3,3", SeedCounts())
+    End Sub
+
+    <Fact>
+    Public Sub Home_SendsAnonymousToLogin_ShowsPages_ChangeCultureSetsCookie()
+        Dim browser = Site.Browser()
+        Dim index = browser.GetAsync("/").Result
+        Assert.Equal(HttpStatusCode.Redirect, index.StatusCode)
+        Assert.Equal("/Account/Login", index.Headers.Location.OriginalString)
+        Assert.Contains("Your app description page.", browser.GetStringAsync("/Home/About").Result)
+        Assert.Contains("Your contact page.", browser.GetStringAsync("/Home/Contact").Result)
+
+        Dim culture = browser.GetAsync("/Home/ChangeCulture?lang=es").Result
+        Assert.Equal("/?culture=es", culture.Headers.Location.OriginalString)
+        Assert.Contains(culture.Headers.GetValues("Set-Cookie"), Function(c) c.StartsWith("lang=es"))
+
+        Dim name = Site.NewUser("pw1234")
+        Site.PostForm(browser, "/Account/Login", "/Account/Login", "UserName", name, "Password", "pw1234")
+        Assert.Contains("Modify this template", browser.GetStringAsync("/").Result)
+        Site.Sql("DELETE FROM USUARIS WHERE NomUsuari = @p0", name)
+    End Sub
+
+    <Fact>
+    Public Sub Account_LoginThroughGeneralLogin_WrongOrEmptyShowsForm_LogOffSignsOut()
+        Dim browser = Site.Browser()
+        Dim name = Site.NewUser("Secret1")
+        Try
+            Dim wrong = Site.PostForm(browser, "/Account/Login", "/Account/Login", "UserName", name, "Password", "secret1")
+            Assert.Equal(HttpStatusCode.OK, wrong.StatusCode)
+            Assert.Contains("El nom d&#39;usuari o la contrasenya no s&#243;n correctes.", wrong.Content.ReadAsStringAsync().Result)
+            Dim empty = Site.PostForm(browser, "/Account/Login", "/Account/Login", "UserName", name, "Password", "")
+            Assert.Contains("field-validation-error", empty.Content.ReadAsStringAsync().Result)
+            Assert.Equal(HttpStatusCode.Redirect, browser.GetAsync("/").Result.StatusCode)
+
+            Dim ok = Site.PostForm(browser, "/Account/Login", "/Account/Login", "UserName", name.ToUpper(), "Password", "Secret1")
+            Assert.Equal("/", ok.Headers.Location.OriginalString)
+            Assert.Contains(">" & name & "</span>", browser.GetStringAsync("/").Result)
+
+            Site.PostForm(browser, "/", "/Account/LogOff")
+            Assert.Equal("/Account/Login", browser.GetAsync("/").Result.Headers.Location.OriginalString)
+        Finally
+            Site.Sql("DELETE FROM USUARIS WHERE NomUsuari = @p0", name)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Account_RegisterMakesTheFirstAdministratorOnly()
+        Dim first = "a" & Guid.NewGuid().ToString("N").Substring(0, 12)
+        Dim second = first & "b"
+        Try
+            If CLng(Site.Sql("SELECT COUNT(*) FROM USUARIS WHERE Tipus = 1")) = 0 Then
+                Dim made = Site.PostForm(Site.Browser(), "/Account/Register", "/Account/Register", "UserName", first, "Password", "secret1", "ConfirmPassword", "secret1")
+                Assert.Equal("/", made.Headers.Location.OriginalString)
+                Assert.Equal(1L, CLng(Site.Sql("SELECT COUNT(*) FROM USUARIS WHERE NomUsuari = @p0 AND Tipus = 1", first)))
+            End If
+            Dim browser = Site.Browser()
+            Assert.Equal("/Account/Login", browser.GetAsync("/Account/Register").Result.Headers.Location.OriginalString)
+            Dim refused = Site.PostForm(browser, "/Account/Login", "/Account/Register", "UserName", second, "Password", "secret1", "ConfirmPassword", "secret1")
+            Assert.Contains("La creaci&#243; de l&#39;usuari s&#39;ha cancel&#183;lat.", refused.Content.ReadAsStringAsync().Result)
+            Assert.Equal(0L, CLng(Site.Sql("SELECT COUNT(*) FROM USUARIS WHERE NomUsuari = @p0", second)))
+        Finally
+            Site.Sql("DELETE FROM USUARIS WHERE NomUsuari IN (@p0, @p1)", first, second)
+        End Try
+    End Sub
+
+End Class
