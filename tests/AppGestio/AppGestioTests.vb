@@ -6,13 +6,14 @@ Imports MySql.Data.MySqlClient
 Imports Xunit
 
 ''' <summary>
-''' Starts MariaDB and the AppGestio site on port 8202 (its first start makes the database); the tests use the site
+''' Starts MariaDB and the AppGestio site on port 8203 (its first start makes the database); the tests use the site
 ''' as a browser does and look at the rows in the shared dbo database, where other parts add rows of their own.
+''' Other checkouts on this machine run these tests too: the site is theirs while /tmp/sites names their folder.
 ''' </summary>
 Public Class AppGestioSite
     Implements IDisposable
 
-    Public Const Url As String = "http://127.0.0.1:8202"
+    Public Const Url As String = "http://127.0.0.1:8203"
     Public ReadOnly Root As String = FindRoot()
     Private ReadOnly CnnStr As String
 
@@ -23,13 +24,24 @@ Public Class AppGestioSite
             First(Function(a) a.@name = "BaseDadesCnn").@connectionString
     End Sub
 
+    ''' <summary>Waits (5 minutes at most) while another checkout's test run has the site, then starts it.</summary>
     Public Sub Start()
-        Run("bash scripts/site.sh start appgestio-test 001_AppGestio/src 8202")
+        For i = 1 To 150
+            If Not HeldByAnother() Then Exit For
+            Threading.Thread.Sleep(2000)
+        Next
+        Run("bash scripts/site.sh start appgestio-tests 001_AppGestio/src 8203")
     End Sub
 
     Public Sub [Stop]()
-        Run("bash scripts/site.sh stop appgestio-test")
+        If Not HeldByAnother() Then Run("bash scripts/site.sh stop appgestio-tests")
     End Sub
+
+    Private Function HeldByAnother() As Boolean
+        Const dir As String = "/tmp/sites/appgestio-tests/"
+        Return File.Exists(dir & "nginx.pid") AndAlso File.Exists(dir & "site") AndAlso
+            Not File.ReadAllText(dir & "site").StartsWith(Path.Combine(Root, "001_AppGestio/src") & " ")
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         [Stop]()
