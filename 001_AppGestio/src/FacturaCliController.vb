@@ -104,6 +104,8 @@ Public Class FacturaCliController
         Try
 
             If ModelState.IsValid Then
+                ' the form holds the header only: keep the stored lines (FromObject copies LiniesFactura)
+                facturacli.LiniesFactura = General.GetFacturaCliById(facturacli.FacturaCliId).LiniesFactura
                 General.Actualitza(facturacli)
             Else
                 Throw New Exception
@@ -113,6 +115,7 @@ Public Class FacturaCliController
 
         Catch
 
+            ViewData("clients") = General.GetClientsList("nom", "")
             Return View(facturacli)
 
         End Try

@@ -14,7 +14,7 @@ End Code
     @Html.HiddenFor(Function(m) m.FormaPagament)
     @<dl class="dl-horizontal">
         <dt>@My.Resources.Recursos.camps_client</dt>
-        <dd>@Html.DropDownListFor(Function(m) m.ClientId, New SelectList(CType(ViewData("clients"), IEnumerable), "ClientId", "Nom", Model.ClientId))</dd>
+        <dd>@Html.DropDownListFor(Function(m) m.ClientId, New SelectList(CType(ViewData("clients"), IEnumerable(Of Client)), "ClientId", "Nom"))</dd>
         <dt>@My.Resources.Recursos.camps_data</dt>
         <dd>@Html.TextBoxFor(Function(m) m.Data) @Html.ValidationMessageFor(Function(m) m.Data)</dd>
         <dt>@My.Resources.Recursos.camps_descripcio</dt>
