@@ -7,6 +7,7 @@ Imports System.Text.RegularExpressions
 Imports AppGestio
 Imports AppGestio.DataLayer
 Imports AppGestio.ModelLayer
+Imports My.Resources
 Imports MySql.Data.MySqlClient
 Imports Xunit
 
@@ -119,13 +120,33 @@ Public Class FacturaCliTests
         Me.Site = site
     End Sub
 
+    Private Function Button(ByVal id As Long, ByVal boton As String) As String
+        Return Site.Post("/FacturaCli/Details/" & id, "/FacturaCli/Details/" & id, "boton", boton).Content.ReadAsStringAsync().Result
+    End Function
+
+    ''' <summary>A GET action (Acceptar, Facturar, Anular), which always goes back to the list.</summary>
+    Private Sub Action(ByVal name As String, ByVal id As Long)
+        Assert.Equal("/FacturaCli", Site.Browser.GetAsync("/FacturaCli/" & name & "/" & id).Result.Headers.Location.OriginalString)
+    End Sub
+
+    Private Function Cobraments(ByVal id As Long) As Object
+        Return Site.Sql("SELECT GROUP_CONCAT(Numero, ':', ROUND(Import, 2), ':', DATE(DataVenciment), ':', Estat ORDER BY Numero) FROM COBRAMENTS WHERE FacturaCliId = @p0", id)
+    End Function
+
     <Fact>
     Public Sub Index_ListsTheInvoicesBetweenTheDates_ElseTheLastMonth()
-        Dim id = Site.NewFactura()
-        Dim today = Now.ToString("yyyy-MM-dd")
-        Assert.Contains("/FacturaCli/Details/" & id & """", Site.Get("/FacturaCli?txtFechaIni=" & today & "&txtFechaFin=" & today))
-        Assert.DoesNotContain("/FacturaCli/Details/" & id & """", Site.Get("/FacturaCli?txtFechaIni=2000-01-01&txtFechaFin=" & Now.AddDays(-1).ToString("yyyy-MM-dd")))
-        Assert.Contains("/FacturaCli/Details/" & id & """", Site.Get("/FacturaCli?txtFechaIni=x"))
+        Dim id = Site.NewFactura(), old = Site.NewFactura()
+        Site.Sql("UPDATE FACTURAS_CLI SET Data = NOW() - INTERVAL 40 DAY WHERE FacturaCliId = @p0", old)
+        Dim today = Now.ToString("yyyy-MM-dd"), link = "/FacturaCli/Details/{0}"""
+        Dim list = Site.Get("/FacturaCli?txtFechaIni=" & today & "&txtFechaFin=" & today)
+        Assert.Contains(String.Format(link, id), list)
+        Assert.DoesNotContain(String.Format(link, old), list)
+        list = Site.Get("/FacturaCli?txtFechaIni=" & Now.AddDays(-41).ToString("yyyy-MM-dd") & "&txtFechaFin=" & Now.AddDays(-39).ToString("yyyy-MM-dd"))
+        Assert.Contains(String.Format(link, old), list)
+        Assert.DoesNotContain(String.Format(link, id), list)
+        list = Site.Get("/FacturaCli?txtFechaIni=x")
+        Assert.Contains(String.Format(link, id), list)
+        Assert.DoesNotContain(String.Format(link, old), list)
     End Sub
 
     <Fact>
@@ -139,6 +160,87 @@ Public Class FacturaCliTests
         Assert.Contains("id=""import"">150.04<", page)
         Assert.Equal(HttpStatusCode.BadRequest, Site.Browser.GetAsync("/FacturaCli/Details").Result.StatusCode)
         Assert.Equal(HttpStatusCode.NotFound, Site.Browser.GetAsync("/FacturaCli/Details/9999999999").Result.StatusCode)
+    End Sub
+
+    <Fact>
+    Public Sub Accept_ButtonAndAcceptar_MakeAGeneradaAcceptada_OtherStatesStay()
+        Dim a = Site.NewFactura(), b = Site.NewFactura()
+        Assert.Contains("<dd>Acceptada</dd>", Button(a, Recursos.button_acceptar))
+        Assert.Equal(EnumEstatsFactura.Acceptada, Site.Estat(a))
+        Action("Acceptar", b)
+        Assert.Equal(EnumEstatsFactura.Acceptada, Site.Estat(b))
+        Action("Facturar", b)
+        Action("Acceptar", b)
+        Button(b, Recursos.button_acceptar)
+        Assert.Equal(EnumEstatsFactura.Facturada, Site.Estat(b))
+        Action("Acceptar", 9999999999)
+    End Sub
+
+    <Fact>
+    Public Sub Invoice_ButtonAndFacturar_MakeAnAcceptadaFacturada_WithAMonthlyCollectionEach()
+        Dim a = Site.NewFactura(), b = Site.NewFactura()
+        Action("Facturar", a)
+        Assert.Equal(EnumEstatsFactura.Generada, Site.Estat(a))
+        Action("Acceptar", a)
+        Assert.Contains("<dd>Facturada</dd>", Button(a, Recursos.button_facturar))
+        Assert.Equal(EnumEstatsFactura.Facturada, Site.Estat(a))
+        Dim d = CDate(Site.Sql("SELECT Data FROM FACTURAS_CLI WHERE FacturaCliId = @p0", a))
+        Assert.Equal(String.Format("1:50.01:{0:yyyy-MM-dd}:0,2:50.01:{1:yyyy-MM-dd}:0,3:50.02:{2:yyyy-MM-dd}:0", d, d.AddMonths(1), d.AddMonths(2)), Cobraments(a))
+        Action("Facturar", a)
+        Assert.Equal(3L, CLng(Site.Sql("SELECT COUNT(*) FROM COBRAMENTS WHERE FacturaCliId = @p0", a)))
+        Action("Acceptar", b)
+        Action("Facturar", b)
+        Assert.Equal(EnumEstatsFactura.Facturada, Site.Estat(b))
+        Assert.Equal(3L, CLng(Site.Sql("SELECT COUNT(*) FROM COBRAMENTS WHERE FacturaCliId = @p0", b)))
+    End Sub
+
+    <Fact>
+    Public Sub Cancel_ButtonAndAnular_TakeFacturadaToAcceptadaWithoutCollections_AndAcceptadaToGenerada()
+        Dim a = Site.NewFactura()
+        Action("Anular", a)
+        Assert.Equal(EnumEstatsFactura.Generada, Site.Estat(a))
+        Action("Acceptar", a)
+        Action("Facturar", a)
+        Assert.Contains("<dd>Acceptada</dd>", Button(a, Recursos.button_anular))
+        Assert.Equal(EnumEstatsFactura.Acceptada, Site.Estat(a))
+        Assert.Equal(DBNull.Value, Cobraments(a))
+        Action("Anular", a)
+        Assert.Equal(EnumEstatsFactura.Generada, Site.Estat(a))
+        Action("Acceptar", a)
+        Action("Facturar", a)
+        Action("Anular", a)
+        Assert.Equal(EnumEstatsFactura.Acceptada, Site.Estat(a))
+        Assert.Equal(DBNull.Value, Cobraments(a))
+    End Sub
+
+    <Fact>
+    Public Sub Edit_SavesTheHeaderAndKeepsTheLines_AnInvalidFormIsShownAgain()
+        Dim id = Site.NewFactura(), url = "/FacturaCli/Edit/" & id
+        Assert.Contains("id=""suma"">130.00<", Site.Get("/FacturaCli/Details/" & id))
+        Assert.Contains("<select id=""ClientId"" name=""ClientId"">", Site.Get(url))
+        Dim fields = {"FacturaCliId", CStr(id), "EstatFactura", "Generada", "Usuari", "1", "FormaPagament", "Targeta", "ClientId", "1",
+                      "Data", "2026-01-02 10:00", "Descripcio", "Editada", "PercDescompte", "5", "NumVenciments", "2", "Observacions", "obs"}
+        Assert.Equal("/FacturaCli", Site.Post(url, url, fields).Headers.Location.OriginalString)
+        Assert.Equal("2026-01-02 10:00:00|Editada|5|1|2|obs|2", Site.Sql("SELECT CONCAT_WS('|', f.Data, f.Descripcio, f.PercDescompte, FormaPagament, NumVenciments, Observacions, COUNT(*)) " &
+                                                                         "FROM FACTURAS_CLI f JOIN FACTURAS_CLI_LIN l USING (FacturaCliId) WHERE FacturaCliId = @p0", id))
+        Assert.Contains("id=""suma"">130.00<", Site.Get("/FacturaCli/Details/" & id))
+        fields(11) = "no date"
+        fields(13) = "Altra"
+        Dim page = Site.Post(url, url, fields).Content.ReadAsStringAsync().Result
+        Assert.Contains("field-validation-error", page)
+        Assert.Contains("<select id=""ClientId"" name=""ClientId"">", page)
+        Assert.Equal("Editada", Site.Sql("SELECT Descripcio FROM FACTURAS_CLI WHERE FacturaCliId = @p0", id))
+    End Sub
+
+    <Fact>
+    Public Sub Delete_ButtonAndConfirmation_RemoveTheInvoiceAndItsLines()
+        Dim a = Site.NewFactura(), b = Site.NewFactura(), url = "/FacturaCli/Delete/" & a
+        Assert.Contains("Vol eliminar aquesta factura", Site.Get(url))
+        Assert.Equal("/FacturaCli", Site.Post(url, url, "submitButton", Recursos.camps_eliminar).Headers.Location.OriginalString)
+        Button(b, Recursos.camps_eliminar)
+        Assert.Equal(0L, CLng(Site.Sql("SELECT COUNT(*) FROM FACTURAS_CLI WHERE FacturaCliId IN (@p0, @p1)", a, b)))
+        Assert.Equal(0L, CLng(Site.Sql("SELECT COUNT(*) FROM FACTURAS_CLI_LIN WHERE FacturaCliId IN (@p0, @p1)", a, b)))
+        Assert.Equal(HttpStatusCode.NotFound, Site.Browser.GetAsync(url).Result.StatusCode)
     End Sub
 
 End Class
