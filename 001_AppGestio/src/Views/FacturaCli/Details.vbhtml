@@ -1,30 +1,30 @@
 @ModelType AppGestio.ModelLayer.FacturaCli
 @Code
-    ViewData("Title") = My.Resources.Recursos.fact_detalls
+    ViewData("Title") = Recursos.fact_detalls
 End Code
 
-<h2>@My.Resources.Recursos.fact_detalls</h2>
+<h2>@Recursos.fact_detalls</h2>
 
 <dl class="dl-horizontal">
-    <dt>@My.Resources.Recursos.camps_factura</dt><dd>@Model.FacturaCliId</dd>
-    <dt>@My.Resources.Recursos.camps_client</dt><dd>@Model.Client.Nom</dd>
-    <dt>@My.Resources.Recursos.camps_data</dt><dd>@Model.Data.ToShortDateString()</dd>
-    <dt>@My.Resources.Recursos.camps_descripcio</dt><dd>@Model.Descripcio</dd>
-    <dt>@My.Resources.Recursos.camps_estat</dt><dd>@Model.EstatFactura.ToString()</dd>
-    <dt>@My.Resources.Recursos.label_num_venc</dt><dd>@Model.NumVenciments</dd>
-    <dt>@My.Resources.Recursos.label_obs</dt><dd>@Model.Observacions</dd>
+    <dt>@Recursos.camps_factura</dt><dd>@Model.FacturaCliId</dd>
+    <dt>@Recursos.camps_client</dt><dd>@Model.Client.Nom</dd>
+    <dt>@Recursos.camps_data</dt><dd>@Model.Data.ToShortDateString()</dd>
+    <dt>@Recursos.camps_descripcio</dt><dd>@Model.Descripcio</dd>
+    <dt>@Recursos.camps_estat</dt><dd>@Model.EstatFactura.ToString()</dd>
+    <dt>@Recursos.label_num_venc</dt><dd>@Model.NumVenciments</dd>
+    <dt>@Recursos.label_obs</dt><dd>@Model.Observacions</dd>
 </dl>
 
 <table class="table">
     <tr>
-        <th>@My.Resources.Recursos.label_linia</th>
-        <th>@My.Resources.Recursos.camps_descripcio</th>
-        <th>@My.Resources.Recursos.camps_quantitat</th>
-        <th>@My.Resources.Recursos.camps_unitats</th>
-        <th>@My.Resources.Recursos.camps_preu</th>
-        <th>@My.Resources.Recursos.label_descompte</th>
-        <th>@My.Resources.Recursos.camps_iva</th>
-        <th>@My.Resources.Recursos.camps_import</th>
+        <th>@Recursos.label_linia</th>
+        <th>@Recursos.camps_descripcio</th>
+        <th>@Recursos.camps_quantitat</th>
+        <th>@Recursos.camps_unitats</th>
+        <th>@Recursos.camps_preu</th>
+        <th>@Recursos.label_descompte</th>
+        <th>@Recursos.camps_iva</th>
+        <th>@Recursos.camps_import</th>
     </tr>
     @If Model.LiniesFactura IsNot Nothing Then
         For Each lin In Model.LiniesFactura
@@ -43,23 +43,23 @@ End Code
 </table>
 
 <dl class="dl-horizontal">
-    <dt>@My.Resources.Recursos.label_suma</dt><dd id="suma">@Model.Suma.ToString("N2")</dd>
-    <dt>@My.Resources.Recursos.label_IVA</dt><dd id="iva">@Model.IVA.ToString("N2")</dd>
-    <dt>@My.Resources.Recursos.label_descompte</dt><dd id="descompte">@Model.Descompte.ToString("N2")</dd>
-    <dt>@My.Resources.Recursos.label_import</dt><dd id="import">@Model.Import.ToString("N2")</dd>
+    <dt>@Recursos.label_suma</dt><dd id="suma">@Model.Suma.ToString("N2")</dd>
+    <dt>@Recursos.label_IVA</dt><dd id="iva">@Model.IVA.ToString("N2")</dd>
+    <dt>@Recursos.label_descompte</dt><dd id="descompte">@Model.Descompte.ToString("N2")</dd>
+    <dt>@Recursos.label_import</dt><dd id="import">@Model.Import.ToString("N2")</dd>
 </dl>
 
 @Using Html.BeginForm()
     @Html.AntiForgeryToken()
     @<p>
-        <input type="submit" name="boton" value="@My.Resources.Recursos.camps_eliminar" />
-        <input type="submit" name="boton" value="@My.Resources.Recursos.button_anular" />
-        <input type="submit" name="boton" value="@My.Resources.Recursos.button_acceptar" />
-        <input type="submit" name="boton" value="@My.Resources.Recursos.button_facturar" />
+        <input type="submit" name="boton" value="@Recursos.camps_eliminar" />
+        <input type="submit" name="boton" value="@Recursos.button_anular" />
+        <input type="submit" name="boton" value="@Recursos.button_acceptar" />
+        <input type="submit" name="boton" value="@Recursos.button_facturar" />
     </p>
 End Using
 
 <p>
-    @Html.ActionLink(My.Resources.Recursos.camps_editar, "Edit", New With {.id = Model.FacturaCliId}) |
-    @Html.ActionLink(My.Resources.Recursos.button_tornarALlista, "Index")
+    @Html.ActionLink(Recursos.camps_editar, "Edit", New With {.id = Model.FacturaCliId}) |
+    @Html.ActionLink(Recursos.button_tornarALlista, "Index")
 </p>

@@ -1,9 +1,9 @@
 @ModelType AppGestio.ModelLayer.FacturaCli
 @Code
-    ViewData("Title") = My.Resources.Recursos.fact_gestioDeFactures
+    ViewData("Title") = Recursos.fact_gestioDeFactures
 End Code
 
-<h2>@My.Resources.Recursos.camps_factura @Model.FacturaCliId</h2>
+<h2>@Recursos.camps_factura @Model.FacturaCliId</h2>
 
 @Using Html.BeginForm()
     @Html.AntiForgeryToken()
@@ -13,23 +13,23 @@ End Code
     @Html.HiddenFor(Function(m) m.Usuari)
     @Html.HiddenFor(Function(m) m.FormaPagament)
     @<dl class="dl-horizontal">
-        <dt>@My.Resources.Recursos.camps_client</dt>
+        <dt>@Recursos.camps_client</dt>
         <dd>@Html.DropDownListFor(Function(m) m.ClientId, New SelectList(CType(ViewData("clients"), IEnumerable(Of Client)), "ClientId", "Nom"))</dd>
-        <dt>@My.Resources.Recursos.camps_data</dt>
+        <dt>@Recursos.camps_data</dt>
         <dd>@Html.TextBoxFor(Function(m) m.Data) @Html.ValidationMessageFor(Function(m) m.Data)</dd>
-        <dt>@My.Resources.Recursos.camps_descripcio</dt>
+        <dt>@Recursos.camps_descripcio</dt>
         <dd>@Html.TextBoxFor(Function(m) m.Descripcio)</dd>
-        <dt>@My.Resources.Recursos.label_descompte</dt>
+        <dt>@Recursos.label_descompte</dt>
         <dd>@Html.TextBoxFor(Function(m) m.PercDescompte) @Html.ValidationMessageFor(Function(m) m.PercDescompte)</dd>
-        <dt>@My.Resources.Recursos.camps_estat</dt>
+        <dt>@Recursos.camps_estat</dt>
         <dd>@Model.EstatFactura.ToString()</dd>
-        <dt>@My.Resources.Recursos.label_num_venc</dt>
+        <dt>@Recursos.label_num_venc</dt>
         <dd>@Html.TextBoxFor(Function(m) m.NumVenciments) @Html.ValidationMessageFor(Function(m) m.NumVenciments)</dd>
-        <dt>@My.Resources.Recursos.label_obs</dt>
+        <dt>@Recursos.label_obs</dt>
         <dd>@Html.TextAreaFor(Function(m) m.Observacions)</dd>
     </dl>
     @<p>
-        <input type="submit" value="@My.Resources.Recursos.button_guardar" />
-        @Html.ActionLink(My.Resources.Recursos.button_tornarALlista, "Index")
+        <input type="submit" value="@Recursos.button_guardar" />
+        @Html.ActionLink(Recursos.button_tornarALlista, "Index")
     </p>
 End Using
