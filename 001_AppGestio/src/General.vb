@@ -770,7 +770,7 @@ Public Class General
         If f IsNot Nothing Then
             If f.EstatFactura = EnumEstatsFacturaPro.Facturada Then
                 If f.Pagaments IsNot Nothing Then
-                    f.Pagaments.Clear()
+                    ctx.PAGAMENTS.RemoveRange(f.Pagaments.ToList())
                 End If
                 f.EstatFactura = EnumEstatsFacturaPro.Generada
                 ctx.SaveChanges()
