@@ -814,7 +814,7 @@ Public Class General
                 .FacturaProId = GetNewIdFacturaPro()
                 .Descripcio = Recursos.camps_factura & " " & .FacturaProId
             End With
-            factura.LiniesFactura.Add(New FacturaProLin With {.Descripcio = factura.Descripcio, .FacturaPro = factura, .FacturaProId = factura.FacturaProId, .Linia = 1, .PercDescompte = 0, .Quantitat = 1, .PercIVA = 0.21, .Preu = d.Import / (1 + .PercIVA)})
+            factura.LiniesFactura.Add(New FacturaProLin With {.Descripcio = factura.Descripcio, .FacturaPro = factura, .FacturaProId = factura.FacturaProId, .Linia = 1, .PercDescompte = 0, .Quantitat = 1, .PercIVA = 0.21, .Preu = d.Import / (1.0 + .PercIVA)})
             ctx.FACTURES_PRO.Add(factura)
             ctx.SaveChanges()
             Return factura
