@@ -194,6 +194,7 @@ Public Class FacturaProTests
         Assert.Equal({1}, f.LiniesFactura.Select(Function(l) CInt(l.Linia)))
         Assert.Equal(45.0, f.Import, 6)
         Assert.Contains("<span id=""import"">45", S.Html("Edit/" & id))
+        Assert.Equal(HttpStatusCode.OK, S.Send("../Scripts/jquery-1.10.2.min.js").StatusCode)
     End Sub
 
     <Fact>
