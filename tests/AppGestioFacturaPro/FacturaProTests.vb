@@ -1,6 +1,4 @@
-Imports System.Data.Common
 Imports System.Data.Entity
-Imports System.Data.Entity.Infrastructure
 Imports System.IO
 Imports System.Net
 Imports System.Net.Http
@@ -8,32 +6,100 @@ Imports System.Text.RegularExpressions
 Imports AppGestio
 Imports AppGestio.DataLayer
 Imports AppGestio.ModelLayer
-Imports MySql.Data.MySqlClient
+Imports Newtonsoft.Json
 Imports Xunit
 
 ''' <summary>
-''' Starts MariaDB and the AppGestio site on port 8601. The tests use its FacturaPro pages as a browser does (one
-''' session, no redirects followed) and put and read rows through the EF model in the shared dbo database.
+''' The EF model on the site's database, in an AppDomain of its own that reads the site's web.config (connection string,
+''' EF configuration): EF keeps one DbConfiguration a domain, and other tests of this process use EF with the default one.
+''' Entities go back to the tests as JSON.
 ''' </summary>
-Public Class FacturaProSite
-    Implements IDisposable, IDbConnectionFactory
-
-    Public Const Url = "http://127.0.0.1:8601/FacturaPro/"
-    Public ReadOnly Web As New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False, .CookieContainer = New CookieContainer()})
-    Private ReadOnly CnnStr As String
+Public Class SiteModel
+    Inherits MarshalByRefObject
 
     Public Sub New()
-        Run("bash stubs/mariadb.sh start && bash scripts/site.sh start facturapro 001_AppGestio/src 8601")
-        ' the site's own database: its connection string in web.config, for the context named BaseDadesCnn here
-        CnnStr = XDocument.Load(Path.Combine(Root(), "001_AppGestio/src/web.config")).Descendants("add").
-            First(Function(a) a.@name = "BaseDadesCnn").@connectionString
-        AddHandler DbConfiguration.Loaded, Sub(s, e) e.ReplaceService(Of IDbConnectionFactory)(Function(f, k) Me)
         Database.SetInitializer(Of ServiceWCFContext)(Nothing) ' the site migrates it
     End Sub
 
-    Public Function CreateConnection(nameOrConnectionString As String) As DbConnection Implements IDbConnectionFactory.CreateConnection
-        Return New MySqlConnection(CnnStr)
+    Private Shared Function Db() As ServiceWCFContext
+        Dim ctx As New ServiceWCFContext()
+        ctx.Configuration.ProxyCreationEnabled = False
+        Return ctx
     End Function
+
+    Private Shared Function Json(entity As Object) As String
+        Return JsonConvert.SerializeObject(entity, New JsonSerializerSettings With {.ReferenceLoopHandling = ReferenceLoopHandling.Ignore})
+    End Function
+
+    Public Function FirstProveidorId() As Long
+        Using ctx = Db()
+            Return ctx.PROVEIDORS.First().ProveidorId
+        End Using
+    End Function
+
+    Public Function NewFactura(data As Date, descripcio As String, numVenciments As Byte, preus() As Double) As Long
+        Using ctx = Db()
+            Dim f As New FacturaPro(ctx.FACTURES_PRO.Select(Function(x) x.FacturaProId).DefaultIfEmpty(0).Max() + 1) With {
+                .ProveidorId = ctx.PROVEIDORS.First().ProveidorId, .Data = data, .Descripcio = descripcio, .NumVenciments = numVenciments}
+            For i = 0 To preus.Length - 1
+                f.LiniesFactura.Add(New FacturaProLin With {.Linia = CByte(i + 1), .Descripcio = "L" & i, .Quantitat = 1, .Preu = preus(i)})
+            Next
+            ctx.FACTURES_PRO.Add(f)
+            ctx.SaveChanges()
+            Return f.FacturaProId
+        End Using
+    End Function
+
+    Public Function Factura(id As Long) As String
+        Using ctx = Db()
+            Dim f = ctx.FACTURES_PRO.Find(id)
+            If f IsNot Nothing Then ctx.Entry(f).Collection(Function(x) x.LiniesFactura).Load() : ctx.Entry(f).Collection(Function(x) x.Pagaments).Load()
+            Return Json(f)
+        End Using
+    End Function
+
+    Public Function PagamentsOf(id As Long) As Integer
+        Using ctx = Db()
+            Return ctx.PAGAMENTS.Count(Function(p) p.FacturaProId = id)
+        End Using
+    End Function
+
+    Public Function NewDocument(import As Double, estat As EnumEstatsDocument) As String
+        Using ctx = Db()
+            Dim prov = ctx.PROVEIDORS.First()
+            Dim d = New Document With {.ProveidorId = prov.ProveidorId, .Nom = "doc" & Guid.NewGuid().ToString("N") & ".pdf", .nif = prov.NIF,
+                .ContentType = "application/pdf", .dades = New String("x"c, 32), .Longitud = 32, .DataFactura = New Date(2024, 5, 6), .Import = import, .Estat = estat}
+            ctx.DOCUMENTS.Add(d)
+            ctx.SaveChanges()
+            Return Json(d)
+        End Using
+    End Function
+
+    Public Function Document(id As Long) As String
+        Using ctx = Db()
+            Return Json(ctx.DOCUMENTS.Find(id))
+        End Using
+    End Function
+End Class
+
+''' <summary>
+''' Starts MariaDB and the AppGestio site on port 8601. The tests use its FacturaPro pages as a browser does (one
+''' session, no redirects followed) and put and read rows through the EF model (SiteModel) in the shared dbo database.
+''' </summary>
+Public Class FacturaProSite
+    Implements IDisposable
+
+    Public Const Url = "http://127.0.0.1:8601/FacturaPro/"
+    Public ReadOnly Web As New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False, .CookieContainer = New CookieContainer()})
+    Public ReadOnly Model As SiteModel
+    Private ReadOnly ModelDomain As AppDomain
+
+    Public Sub New()
+        Run("bash stubs/mariadb.sh start && bash scripts/site.sh start facturapro 001_AppGestio/src 8601")
+        ModelDomain = AppDomain.CreateDomain("SiteModel", Nothing, New AppDomainSetup With {
+            .ApplicationBase = Path.GetDirectoryName(GetType(SiteModel).Assembly.Location), .ConfigurationFile = Path.Combine(Root(), "001_AppGestio/src/web.config")})
+        Model = CType(ModelDomain.CreateInstanceAndUnwrap(GetType(SiteModel).Assembly.FullName, GetType(SiteModel).FullName), SiteModel)
+    End Sub
 
     Private Shared Function Root() As String
         Return Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(FacturaProSite).Assembly.Location), "..", "..", ".."))
@@ -47,6 +113,7 @@ Public Class FacturaProSite
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        AppDomain.Unload(ModelDomain)
         Run("bash scripts/site.sh stop facturapro")
     End Sub
 
@@ -72,43 +139,21 @@ Public Class FacturaProSite
 
     ''' <summary>A Generada invoice of the first supplier, with a line of quantity 1 and no VAT for each price.</summary>
     Public Function NewFactura(data As Date, descripcio As String, numVenciments As Byte, ParamArray preus() As Double) As Long
-        Using db As New ServiceWCFContext()
-            Dim f As New FacturaPro(db.FACTURES_PRO.Select(Function(x) x.FacturaProId).DefaultIfEmpty(0).Max() + 1) With {
-                .ProveidorId = db.PROVEIDORS.First().ProveidorId, .Data = data, .Descripcio = descripcio, .NumVenciments = numVenciments}
-            For i = 0 To preus.Length - 1
-                f.LiniesFactura.Add(New FacturaProLin With {.Linia = CByte(i + 1), .Descripcio = "L" & i, .Quantitat = 1, .Preu = preus(i)})
-            Next
-            db.FACTURES_PRO.Add(f)
-            db.SaveChanges()
-            Return f.FacturaProId
-        End Using
+        Return Model.NewFactura(data, descripcio, numVenciments, preus)
     End Function
 
     ''' <summary>The invoice as stored now (lines and payments included), or Nothing.</summary>
     Public Function Factura(id As Long) As FacturaPro
-        Using db As New ServiceWCFContext()
-            Dim f = db.FACTURES_PRO.Find(id)
-            If f IsNot Nothing Then db.Entry(f).Collection(Function(x) x.LiniesFactura).Load() : db.Entry(f).Collection(Function(x) x.Pagaments).Load()
-            Return f
-        End Using
+        Return JsonConvert.DeserializeObject(Of FacturaPro)(Model.Factura(id))
     End Function
 
     ''' <summary>A supplier's uploaded invoice as the Reformes service stores it.</summary>
     Public Function NewDocument(import As Double, estat As EnumEstatsDocument) As Document
-        Using db As New ServiceWCFContext()
-            Dim prov = db.PROVEIDORS.First()
-            Dim d = New Document With {.ProveidorId = prov.ProveidorId, .Nom = "doc" & Guid.NewGuid().ToString("N") & ".pdf", .nif = prov.NIF,
-                .ContentType = "application/pdf", .dades = New String("x"c, 32), .Longitud = 32, .DataFactura = New Date(2024, 5, 6), .Import = import, .Estat = estat}
-            db.DOCUMENTS.Add(d)
-            db.SaveChanges()
-            Return d
-        End Using
+        Return JsonConvert.DeserializeObject(Of Document)(Model.NewDocument(import, estat))
     End Function
 
     Public Function Document(id As Long) As Document
-        Using db As New ServiceWCFContext()
-            Return db.DOCUMENTS.Find(id)
-        End Using
+        Return JsonConvert.DeserializeObject(Of Document)(Model.Document(id))
     End Function
 End Class
 
@@ -147,9 +192,7 @@ Public Class FacturaProTests
         Dim f = S.Factura(CLng(edit.Replace("/FacturaPro/Edit/", "")))
         Assert.Equal(EnumEstatsFacturaPro.Generada, f.EstatFactura)
         Assert.InRange(f.Data, Now.AddMinutes(-2), Now.AddMinutes(1))
-        Using db As New ServiceWCFContext()
-            Assert.Equal(db.PROVEIDORS.First().ProveidorId, f.ProveidorId)
-        End Using
+        Assert.Equal(S.Model.FirstProveidorId(), f.ProveidorId)
         Assert.Contains("name=""__RequestVerificationToken""", S.Html(edit.Replace("/FacturaPro/", "")))
     End Sub
 
@@ -230,9 +273,7 @@ Public Class FacturaProTests
 
         Assert.Equal("/FacturaPro", S.Location("Delete/" & id, "id", id))
         Assert.Null(S.Factura(id))
-        Using db As New ServiceWCFContext()
-            Assert.False(db.PAGAMENTS.Any(Function(p) p.FacturaProId = id))
-        End Using
+        Assert.Equal(0, S.Model.PagamentsOf(id))
     End Sub
 
     <Fact>
