@@ -665,6 +665,8 @@ Public Class General
             Dim newFactura As FacturaPro
             newFactura = factura
             newFactura.FacturaProId = GetNewIdFacturaPro()
+            newFactura.Proveidor = ctx.PROVEIDORS.Select(Function(PR) PR).FirstOrDefault()
+            newFactura.ProveidorId = newFactura.Proveidor.ProveidorId
             ctx.FACTURES_PRO.Add(newFactura)
         Else
             Dim curFactura As FacturaPro
@@ -775,7 +777,7 @@ Public Class General
         If f IsNot Nothing Then
             If f.EstatFactura = EnumEstatsFacturaPro.Facturada Then
                 If f.Pagaments IsNot Nothing Then
-                    f.Pagaments.Clear()
+                    ctx.PAGAMENTS.RemoveRange(f.Pagaments.ToList())
                 End If
                 f.EstatFactura = EnumEstatsFacturaPro.Generada
                 ctx.SaveChanges()
@@ -819,7 +821,7 @@ Public Class General
                 .FacturaProId = GetNewIdFacturaPro()
                 .Descripcio = Recursos.camps_factura & " " & .FacturaProId
             End With
-            factura.LiniesFactura.Add(New FacturaProLin With {.Descripcio = factura.Descripcio, .FacturaPro = factura, .FacturaProId = factura.FacturaProId, .Linia = 1, .PercDescompte = 0, .Quantitat = 1, .PercIVA = 0.21, .Preu = d.Import / .PercIVA})
+            factura.LiniesFactura.Add(New FacturaProLin With {.Descripcio = factura.Descripcio, .FacturaPro = factura, .FacturaProId = factura.FacturaProId, .Linia = 1, .PercDescompte = 0, .Quantitat = 1, .PercIVA = 0.21, .Preu = d.Import / (1.0 + .PercIVA)})
             ctx.FACTURES_PRO.Add(factura)
             ctx.SaveChanges()
             Return factura
