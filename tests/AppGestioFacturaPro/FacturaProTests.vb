@@ -1,5 +1,3 @@
-Imports System.Data.Entity
-Imports System.IO
 Imports System.Net
 Imports System.Net.Http
 Imports System.Text.RegularExpressions
@@ -10,16 +8,10 @@ Imports Newtonsoft.Json
 Imports Xunit
 
 ''' <summary>
-''' The EF model on the site's database, in an AppDomain of its own that reads the site's web.config (connection string,
-''' EF configuration): EF keeps one DbConfiguration a domain, and other tests of this process use EF with the default one.
-''' Entities go back to the tests as JSON.
+''' The EF model on the site's database, in the tests' AppGestio domain (GestioDomain). Entities go back to the tests as JSON.
 ''' </summary>
 Public Class SiteModel
     Inherits MarshalByRefObject
-
-    Public Sub New()
-        Database.SetInitializer(Of ServiceWCFContext)(Nothing) ' the site migrates it
-    End Sub
 
     Private Shared Function Db() As ServiceWCFContext
         Dim ctx As New ServiceWCFContext()
@@ -90,30 +82,15 @@ Public Class FacturaProSite
     Implements IDisposable
 
     Public Const Url = "http://127.0.0.1:8601/FacturaPro/"
-    Public ReadOnly Web As New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False, .CookieContainer = New CookieContainer()})
+    Public ReadOnly Web As HttpClient = Browser(Url)
     Public ReadOnly Model As SiteModel
-    Private ReadOnly ModelDomain As AppDomain
 
     Public Sub New()
         Run("bash stubs/mariadb.sh start && bash scripts/site.sh start facturapro 001_AppGestio/src 8601")
-        ModelDomain = AppDomain.CreateDomain("SiteModel", Nothing, New AppDomainSetup With {
-            .ApplicationBase = Path.GetDirectoryName(GetType(SiteModel).Assembly.Location), .ConfigurationFile = Path.Combine(Root(), "001_AppGestio/src/web.config")})
-        Model = CType(ModelDomain.CreateInstanceAndUnwrap(GetType(SiteModel).Assembly.FullName, GetType(SiteModel).FullName), SiteModel)
-    End Sub
-
-    Private Shared Function Root() As String
-        Return Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(FacturaProSite).Assembly.Location), "..", "..", ".."))
-    End Function
-
-    Private Shared Sub Run(command As String)
-        Using p = Process.Start(New ProcessStartInfo("bash", "-c '" & command & "'") With {.UseShellExecute = False, .WorkingDirectory = Root()})
-            p.WaitForExit()
-            If p.ExitCode <> 0 Then Throw New Exception(command & " failed")
-        End Using
+        Model = GestioDomain.Worker(Of SiteModel)()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        AppDomain.Unload(ModelDomain)
         Run("bash scripts/site.sh stop facturapro")
     End Sub
 
