@@ -24,7 +24,7 @@ Public Class AppExternsSite
 
     Private Shared Sub Run(command As String)
         Dim info = New ProcessStartInfo("bash", "-c '" & command & "'") With {.UseShellExecute = False, .RedirectStandardError = True,
-            .WorkingDirectory = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(AppExternsSite).Assembly.Location), "..", "..", ".."))}
+            .WorkingDirectory = Root}
         Using p = Process.Start(info)
             Dim errors = p.StandardError.ReadToEnd()
             p.WaitForExit()

@@ -1,8 +1,6 @@
 Imports System.IO
 Imports System.Net
 Imports System.Net.Http
-Imports System.Text.RegularExpressions
-Imports MySql.Data.MySqlClient
 Imports Xunit
 
 ''' <summary>
@@ -14,7 +12,6 @@ Public Class AppGestioSite
     Implements IDisposable
 
     Public Const Url As String = "http://127.0.0.1:8203"
-    Public ReadOnly Root As String = FindRoot()
     Private ReadOnly CnnStr As String
 
     Public Sub New()
@@ -47,47 +44,16 @@ Public Class AppGestioSite
         [Stop]()
     End Sub
 
-    Private Shared Function FindRoot() As String
-        Dim dir = AppDomain.CurrentDomain.BaseDirectory
-        Do Until File.Exists(Path.Combine(dir, "stubs/mariadb.sh"))
-            dir = Path.GetDirectoryName(dir.TrimEnd("/"c))
-        Loop
-        Return dir
-    End Function
-
-    Private Sub Run(ByVal command As String)
-        Dim p = Process.Start(New ProcessStartInfo("bash", "-c """ & command & """") With {.WorkingDirectory = Root, .UseShellExecute = False})
-        p.WaitForExit()
-        If p.ExitCode <> 0 Then Throw New Exception(command & " failed")
-    End Sub
-
     ''' <summary>Runs one statement with @p0, @p1... and returns its first value.</summary>
     Public Function Sql(ByVal text As String, ParamArray values() As Object) As Object
-        Using cnn As New MySqlConnection(CnnStr)
-            cnn.Open()
-            Dim cmd As New MySqlCommand(text, cnn)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
+        Return TestHelpers.Sql(CnnStr, text, values)
     End Function
 
     ''' <summary>A browser of its own: cookies kept, redirects not followed.</summary>
     Public Function Browser() As HttpClient
-        Return New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False, .CookieContainer = New CookieContainer()}) With {.BaseAddress = New Uri(Url)}
+        Return TestHelpers.Browser(Url)
     End Function
 
-    ''' <summary>Posts the form of the page at formPage, with its anti-forgery token and these fields.</summary>
-    Public Function PostForm(ByVal browser As HttpClient, ByVal formPage As String, ByVal action As String, ParamArray fields() As String) As HttpResponseMessage
-        Dim page = browser.GetStringAsync(formPage).Result
-        Dim values As New Dictionary(Of String, String) From {
-            {"__RequestVerificationToken", Regex.Match(page, "name=""__RequestVerificationToken"" type=""hidden"" value=""([^""]+)""").Groups(1).Value}}
-        For i = 0 To fields.Length - 1 Step 2
-            values(fields(i)) = fields(i + 1)
-        Next
-        Return browser.PostAsync(action, New FormUrlEncodedContent(values)).Result
-    End Function
 
     ''' <summary>A user of type UsuariComu with a name no other row holds; returns the name.</summary>
     Public Function NewUser(ByVal password As String) As String
@@ -139,7 +105,7 @@ Public Class AppGestioTests
         Assert.Contains(culture.Headers.GetValues("Set-Cookie"), Function(c) c.StartsWith("lang=es"))
 
         Dim name = Site.NewUser("pw1234")
-        Site.PostForm(browser, "/Account/Login", "/Account/Login", "UserName", name, "Password", "pw1234")
+        PostForm(browser, "/Account/Login", "/Account/Login", "UserName", name, "Password", "pw1234")
         Assert.Contains("Modify this template", browser.GetStringAsync("/").Result)
         Site.Sql("DELETE FROM USUARIS WHERE NomUsuari = @p0", name)
     End Sub
@@ -149,18 +115,18 @@ Public Class AppGestioTests
         Dim browser = Site.Browser()
         Dim name = Site.NewUser("Secret1")
         Try
-            Dim wrong = Site.PostForm(browser, "/Account/Login", "/Account/Login", "UserName", name, "Password", "secret1")
+            Dim wrong = PostForm(browser, "/Account/Login", "/Account/Login", "UserName", name, "Password", "secret1")
             Assert.Equal(HttpStatusCode.OK, wrong.StatusCode)
             Assert.Contains("El nom d&#39;usuari o la contrasenya no s&#243;n correctes.", wrong.Content.ReadAsStringAsync().Result)
-            Dim empty = Site.PostForm(browser, "/Account/Login", "/Account/Login", "UserName", name, "Password", "")
+            Dim empty = PostForm(browser, "/Account/Login", "/Account/Login", "UserName", name, "Password", "")
             Assert.Contains("field-validation-error", empty.Content.ReadAsStringAsync().Result)
             Assert.Equal(HttpStatusCode.Redirect, browser.GetAsync("/").Result.StatusCode)
 
-            Dim ok = Site.PostForm(browser, "/Account/Login", "/Account/Login", "UserName", name.ToUpper(), "Password", "Secret1")
+            Dim ok = PostForm(browser, "/Account/Login", "/Account/Login", "UserName", name.ToUpper(), "Password", "Secret1")
             Assert.Equal("/", ok.Headers.Location.OriginalString)
             Assert.Contains(">" & name & "</span>", browser.GetStringAsync("/").Result)
 
-            Site.PostForm(browser, "/", "/Account/LogOff")
+            PostForm(browser, "/", "/Account/LogOff")
             Assert.Equal("/Account/Login", browser.GetAsync("/").Result.Headers.Location.OriginalString)
         Finally
             Site.Sql("DELETE FROM USUARIS WHERE NomUsuari = @p0", name)
@@ -173,13 +139,13 @@ Public Class AppGestioTests
         Dim second = first & "b"
         Try
             If CLng(Site.Sql("SELECT COUNT(*) FROM USUARIS WHERE Tipus = 1")) = 0 Then
-                Dim made = Site.PostForm(Site.Browser(), "/Account/Register", "/Account/Register", "UserName", first, "Password", "secret1", "ConfirmPassword", "secret1")
+                Dim made = PostForm(Site.Browser(), "/Account/Register", "/Account/Register", "UserName", first, "Password", "secret1", "ConfirmPassword", "secret1")
                 Assert.Equal("/", made.Headers.Location.OriginalString)
                 Assert.Equal(1L, CLng(Site.Sql("SELECT COUNT(*) FROM USUARIS WHERE NomUsuari = @p0 AND Tipus = 1", first)))
             End If
             Dim browser = Site.Browser()
             Assert.Equal("/Account/Login", browser.GetAsync("/Account/Register").Result.Headers.Location.OriginalString)
-            Dim refused = Site.PostForm(browser, "/Account/Login", "/Account/Register", "UserName", second, "Password", "secret1", "ConfirmPassword", "secret1")
+            Dim refused = PostForm(browser, "/Account/Login", "/Account/Register", "UserName", second, "Password", "secret1", "ConfirmPassword", "secret1")
             Assert.Contains("La creaci&#243; de l&#39;usuari s&#39;ha cancel&#183;lat.", refused.Content.ReadAsStringAsync().Result)
             Assert.Equal(0L, CLng(Site.Sql("SELECT COUNT(*) FROM USUARIS WHERE NomUsuari = @p0", second)))
         Finally

@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.ServiceModel
 Imports AppExterns
-Imports MySql.Data.MySqlClient
 Imports Xunit
 
 ''' <summary>
@@ -11,7 +10,6 @@ Imports Xunit
 Public Class ReformesFixture
     Implements IDisposable
 
-    Public ReadOnly Root As String = FindRoot()
     Public ReadOnly Client As ReformesServiceClient
     Private ReadOnly CnnStr As String
     Private Shared Seq As Integer
@@ -28,20 +26,6 @@ Public Class ReformesFixture
             First(Function(s) s.@name = "cnn_str").<value>.Value
     End Sub
 
-    Private Shared Function FindRoot() As String
-        Dim dir = AppDomain.CurrentDomain.BaseDirectory
-        Do Until File.Exists(Path.Combine(dir, "scripts/site.sh"))
-            dir = Path.GetDirectoryName(dir.TrimEnd("/"c))
-        Loop
-        Return dir
-    End Function
-
-    Private Sub Run(ByVal command As String)
-        Dim p = Process.Start(New ProcessStartInfo("bash", "-c """ & command & """") With {.WorkingDirectory = Root, .UseShellExecute = False})
-        p.WaitForExit()
-        If p.ExitCode <> 0 Then Throw New Exception(command & " failed")
-    End Sub
-
     ''' <summary>A value no other row holds, for names, users and ids.</summary>
     Public Function Unique() As Integer
         Seq += 1
@@ -50,15 +34,7 @@ Public Class ReformesFixture
 
     ''' <summary>Runs one statement with @p0, @p1... and returns its first value (for an INSERT, the new id).</summary>
     Public Function Sql(ByVal text As String, ParamArray values() As Object) As Object
-        Using cnn As New MySqlConnection(CnnStr)
-            cnn.Open()
-            Dim cmd As New MySqlCommand(text, cnn)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Dim result = cmd.ExecuteScalar()
-            Return If(text.StartsWith("INSERT"), cmd.LastInsertedId, result)
-        End Using
+        Return TestHelpers.Sql(CnnStr, text, values)
     End Function
 
     Public Function AddProveidor(ByVal user As String, ByVal pass As String, ByVal active As Boolean) As Long

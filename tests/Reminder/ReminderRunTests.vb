@@ -1,5 +1,4 @@
 Imports System.IO
-Imports MySql.Data.MySqlClient
 Imports ReminderSVR
 Imports Xunit
 
@@ -12,12 +11,9 @@ Public Class ReminderRunFixture
     Implements IDisposable
 
     Public Const Dir As String = "/tmp/reminderrun/svc", Lock As String = "/tmp/reminderrun/svc.lock", Sink As String = "/tmp/reminderrun/sink.log"
-    Private ReadOnly Root As String = AppDomain.CurrentDomain.BaseDirectory, CnnStr As String, sinkProc As Process
+    Private ReadOnly CnnStr As String, sinkProc As Process
 
     Public Sub New()
-        Do Until File.Exists(Path.Combine(Root, "scripts/site.sh"))
-            Root = Path.GetDirectoryName(Root.TrimEnd("/"c))
-        Loop
         Run("bash stubs/mariadb.sh start")
         Run("bash scripts/site.sh start reminderrun-appgestio 001_AppGestio/src 8402")
         Run("bash scripts/site.sh stop reminderrun-appgestio")
@@ -27,23 +23,9 @@ Public Class ReminderRunFixture
         sinkProc = Process.Start(New ProcessStartInfo("bash", "-c ""exec python3 -u -m smtpd -n -c DebuggingServer 127.0.0.1:2611 > " & Sink & " 2>&1""") With {.UseShellExecute = False})
     End Sub
 
-    Private Sub Run(command As String)
-        Dim p = Process.Start(New ProcessStartInfo("bash", "-c """ & command & """") With {.WorkingDirectory = Root, .UseShellExecute = False})
-        p.WaitForExit()
-        If p.ExitCode <> 0 Then Throw New Exception(command & " failed")
-    End Sub
-
     ''' <summary>Runs one statement with @p0, @p1... and returns its first value (for an INSERT, the new id).</summary>
     Public Function Sql(text As String, ParamArray values() As Object) As Object
-        Using cnn As New MySqlConnection(CnnStr)
-            cnn.Open()
-            Dim cmd As New MySqlCommand(text, cnn)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Dim result = cmd.ExecuteScalar()
-            Return If(text.StartsWith("INSERT"), cmd.LastInsertedId, result)
-        End Using
+        Return TestHelpers.Sql(CnnStr, text, values)
     End Function
 
     ''' <summary>Starts ReminderSVR under mono-service with its first run a few seconds ahead; returns once it has run.</summary>
