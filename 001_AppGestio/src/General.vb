@@ -84,6 +84,7 @@ Public Class General
         u = ctx.USUARIS.FirstOrDefault(Function(x) x.UsuariId = usuariId)
         If u IsNot Nothing Then
             ctx.USUARIS.Remove(u)
+            ctx.SaveChanges()
         End If
         Return True
     End Function
@@ -839,27 +840,67 @@ Public Class General
 
 #Region "Pagaments"
     Public Shared Function GetpagamentList(DataInicial As Date, DataFinal As Date, Optional estat As EnumEstatsTransaccio = EnumEstatsTransaccio.NoCobrat, Optional proveidorId As Int32 = -1) As List(Of Pagament)
+        Dim query = ctx.PAGAMENTS.Where(Function(x) x.DataVenciment >= New Date(DataInicial.Year, DataInicial.Month, DataInicial.Day, 0, 0, 0) And x.DataVenciment <= New Date(DataFinal.Year, DataFinal.Month, DataFinal.Day, 23, 59, 59))
+        If estat <> 255 Then
+            query = query.Where(Function(x) x.Estat = estat)
+        End If
+        If proveidorId <> -1 Then
+            query = query.Where(Function(x) x.ProveidorId = proveidorId)
+        End If
 
+        Return query.ToList
     End Function
     Public Shared Function GetPagamentById(pagamentID As Long) As Pagament
-
+        Return ctx.PAGAMENTS.FirstOrDefault(Function(x) x.Id = pagamentID)
     End Function
     Public Shared Function Actualitza(pagament As Pagament) As Boolean
-
+        If (pagament.Id < 0) Then
+            Dim newPagament As Pagament
+            newPagament = pagament
+            ctx.PAGAMENTS.Add(newPagament)
+        Else
+            Dim curPagament As Pagament
+            curPagament = ctx.PAGAMENTS.FirstOrDefault(Function(x) x.Id = pagament.Id)
+            If (curPagament Is Nothing) Then
+                Dim newPagament As Pagament
+                newPagament = pagament
+                ctx.PAGAMENTS.Add(newPagament)
+            Else
+                curPagament.FromObject(pagament)
+            End If
+        End If
+        ctx.SaveChanges()
+        Return True
     End Function
     Public Shared Function EliminarPagament(pagamentId As Int32) As Boolean
-
+        Dim u As Pagament
+        u = ctx.PAGAMENTS.FirstOrDefault(Function(x) x.Id = pagamentId)
+        If u IsNot Nothing Then
+            ctx.PAGAMENTS.Remove(u)
+            ctx.SaveChanges()
+            Return True
+        Else
+            Return False
+        End If
     End Function
 
     Public Shared Function ProcessarPagament(pagamentId As Int32) As Pagament
         Dim c As Pagament
-
+        c = ctx.PAGAMENTS.FirstOrDefault(Function(x) x.Id = pagamentId)
+        If c IsNot Nothing Then
+            c.Estat = EnumEstatsTransaccio.Cobrat
+            ctx.SaveChanges()
+        End If
         Return c
     End Function
 
     Public Shared Function CancelarPagament(pagamentId As Int32) As Pagament
         Dim c As Pagament
-
+        c = ctx.PAGAMENTS.FirstOrDefault(Function(x) x.Id = pagamentId)
+        If c IsNot Nothing Then
+            c.Estat = EnumEstatsTransaccio.NoCobrat
+            ctx.SaveChanges()
+        End If
         Return c
     End Function
 
