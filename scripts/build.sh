@@ -4,8 +4,11 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 for proj in \
   006_MyResources/src/App.vbproj \
+  003_ReminderSVR/src/ReminderSVR.vbproj \
+  002_ReminderSVRConfig/src/ReminderSVRConfig.vbproj \
   007_AppExterns/src/AppExterns.vbproj \
   001_AppGestio/src/AppGestio.vbproj \
+  004_Reformes/src/Reformes.vbproj \
   tests/Tests.vbproj
 do
   dotnet build "$proj" -nologo -v q -clp:ErrorsOnly
