@@ -1,5 +1,4 @@
-@ModelType AppGestio.ModelLayer.Pagament
-@Imports My.Resources
+@ModelType Pagament
 @Code
     ViewData("Title") = Recursos.camps_eliminar
 End Code

@@ -1,5 +1,4 @@
-@ModelType IEnumerable(Of AppGestio.ModelLayer.Pagament)
-@Imports My.Resources
+@ModelType IEnumerable(Of Pagament)
 @Code
     ViewData("Title") = Recursos.label_pagaments
 End Code
@@ -22,7 +21,7 @@ End Code
 @For Each item In Model
     Dim currentItem = item
     @<tr>
-        <td>@Html.DisplayFor(Function(m) currentItem.FacturaPro.Descripcio)</td>
+        <td>@currentItem.FacturaProId @Html.DisplayFor(Function(m) currentItem.FacturaPro.Descripcio)</td>
         <td>@Html.DisplayFor(Function(m) currentItem.Proveidor.Nom)</td>
         <td>@Html.DisplayFor(Function(m) currentItem.Numero)</td>
         <td>@Html.DisplayFor(Function(m) currentItem.DataFactura)</td>

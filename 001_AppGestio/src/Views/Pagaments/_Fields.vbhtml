@@ -1,9 +1,8 @@
-@ModelType AppGestio.ModelLayer.Pagament
-@Imports My.Resources
+@ModelType Pagament
 @* The fields a payment shows (Details, Delete). *@
 <dl class="dl-horizontal">
     <dt>@Recursos.camps_factura</dt>
-    <dd>@Html.DisplayFor(Function(m) m.FacturaPro.Descripcio)</dd>
+    <dd>@Model.FacturaProId @Html.DisplayFor(Function(m) m.FacturaPro.Descripcio)</dd>
     <dt>@Recursos.camps_proveidor</dt>
     <dd>@Html.DisplayFor(Function(m) m.Proveidor.Nom)</dd>
     <dt>Número</dt>

@@ -1,5 +1,4 @@
-@ModelType AppGestio.ModelLayer.Pagament
-@Imports My.Resources
+@ModelType Pagament
 @* The editable fields of a payment (Create, Edit); the lists come in ViewBag.FacturaProId and ViewBag.ProveidorId. *@
 @Html.ValidationSummary(True)
 <div>
