@@ -57,7 +57,7 @@ Public Class FacturaCliSite
             "SELECT @p0, MIN(ClientId), 0, 'FacturaCliTests', NOW(), 1, 10, 0, 3 FROM CLIENTS", id)
         Sql("INSERT INTO PRESSUPOSTOS_LIN (PressupostId, Linia, Descripcio, Quantitat, Preu, PercDescompte, PercIVA) " &
             "VALUES (@p0, 1, 'Pintar', 3, 10, 20, 0.21), (@p0, 2, 'Enrajolar', 1, 100, 0, 0.21)", id)
-        Return GestioDomain.Run(Function() General.AcceptarPressupost(id)).FacturaCliId
+        Return CLng(GestioDomain.Run(Function(a) General.AcceptarPressupost(a(0)).FacturaCliId, id))
     End Function
 
     Public Function Estat(ByVal id As Long) As EnumEstatsFactura

@@ -1,49 +1,33 @@
 Imports System.IO
 Imports System.Net
 Imports System.Net.Http
-Imports System.Text.RegularExpressions
 Imports AppGestio
 Imports AppGestio.ModelLayer
-Imports MySql.Data.MySqlClient
 Imports Xunit
 
 ''' <summary>
-''' MariaDB and the AppGestio site on port 8702 (its start makes the database). General runs in an application domain
-''' set up as the site is (its web.config: connection string and EF's MariaDB configuration), since EF keeps one
-''' configuration a domain and other parts' tests use EF here with theirs; the rows are checked with MySql.Data.
+''' MariaDB and the AppGestio site on port 8702 (its start makes the database). General runs in the tests' AppGestio
+''' domain (GestioDomain), set up as the site is (its web.config: connection string and EF's MariaDB configuration),
+''' since EF keeps one configuration a domain and other parts' tests use EF here with theirs; the rows are checked with MySql.Data.
 ''' </summary>
 Public Class PagamentsSite
     Implements IDisposable
 
     Public Const Url As String = "http://127.0.0.1:8702"
-    Private ReadOnly Bin As String = Path.GetDirectoryName(GetType(PagamentsSite).Assembly.Location)
-    Private ReadOnly Root As String = Path.GetFullPath(Path.Combine(Bin, "../../.."))
     Private ReadOnly CnnStr As String
-    Private ReadOnly Domain As AppDomain
-    Private ReadOnly Runner As InSite
 
     Public Sub New()
         Run("bash stubs/mariadb.sh start && bash scripts/site.sh start pagaments-test 001_AppGestio/src 8702")
-        Dim config = Path.Combine(Root, "001_AppGestio/src/web.config")
-        CnnStr = XDocument.Load(config).Descendants("add").First(Function(a) a.@name = "BaseDadesCnn").@connectionString
-        Domain = AppDomain.CreateDomain("AppGestio", Nothing, New AppDomainSetup With {.ApplicationBase = Bin, .ConfigurationFile = config})
-        Runner = CType(Domain.CreateInstanceAndUnwrap(GetType(InSite).Assembly.FullName, GetType(InSite).FullName), InSite)
+        CnnStr = XDocument.Load(Path.Combine(Root, "001_AppGestio/src/web.config")).Descendants("add").First(Function(a) a.@name = "BaseDadesCnn").@connectionString
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        AppDomain.Unload(Domain)
         Run("bash scripts/site.sh stop pagaments-test")
-    End Sub
-
-    Private Sub Run(ByVal command As String)
-        Dim p = Process.Start(New ProcessStartInfo("bash", "-c """ & command & """") With {.WorkingDirectory = Root, .UseShellExecute = False})
-        p.WaitForExit()
-        If p.ExitCode <> 0 Then Throw New Exception(command & " failed")
     End Sub
 
     ''' <summary>Runs body (a lambda that captures nothing: its values come in args) where General runs; gives its result.</summary>
     Public Function General(ByVal body As Func(Of Object(), Object), ParamArray args() As Object) As Object
-        Return Runner.Run(body, args)
+        Return GestioDomain.Run(body, args)
     End Function
 
     ''' <summary>A new supplier's invoice of 100 in two terms (today and a month on), invoiced through General.</summary>
@@ -53,14 +37,7 @@ Public Class PagamentsSite
 
     ''' <summary>Runs one statement with @p0, @p1... and returns its first value.</summary>
     Public Function Sql(ByVal text As String, ParamArray values() As Object) As Object
-        Using cnn As New MySqlConnection(CnnStr)
-            cnn.Open()
-            Dim cmd As New MySqlCommand(text, cnn)
-            For i = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
+        Return TestHelpers.Sql(CnnStr, text, values)
     End Function
 
     ''' <summary>Import and Estat of a saved payment ("75 1"), or Nothing when there is none.</summary>
@@ -70,14 +47,7 @@ Public Class PagamentsSite
 
     ''' <summary>Posts the form of the page at formPage (redirects not followed) with its token and these fields.</summary>
     Public Function PostForm(ByVal formPage As String, ParamArray fields() As String) As HttpResponseMessage
-        Dim browser = New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False}) With {.BaseAddress = New Uri(Url)}
-        Dim page = browser.GetStringAsync(formPage).Result
-        Dim values As New Dictionary(Of String, String) From {
-            {"__RequestVerificationToken", Regex.Match(page, "name=""__RequestVerificationToken"" type=""hidden"" value=""([^""]+)""").Groups(1).Value}}
-        For i = 0 To fields.Length - 1 Step 2
-            values(fields(i)) = fields(i + 1)
-        Next
-        Return browser.PostAsync(formPage, New FormUrlEncodedContent(values)).Result
+        Return TestHelpers.PostForm(Browser(Url), formPage, formPage, fields)
     End Function
 
     Public Function GetPage(ByVal page As String) As HttpResponseMessage
@@ -85,19 +55,16 @@ Public Class PagamentsSite
     End Function
 End Class
 
-''' <summary>Lives in the site's domain: runs the tests' calls to General there.</summary>
+''' <summary>Runs in the tests' AppGestio domain (GestioDomain): an invoiced invoice made through General there.</summary>
 Public Class InSite
-    Inherits MarshalByRefObject
-
-    Public Function Run(ByVal body As Func(Of Object(), Object), ByVal args() As Object) As Object
-        Return body(args)
-    End Function
-
     Public Shared Function NewFacturada() As Facturada
         Dim prov As New Proveidor With {.Nom = "prov" & Guid.NewGuid().ToString("N").Substring(0, 10)}
         General.Actualitza(prov)
         Dim f As New FacturaPro(-1) With {.ProveidorId = prov.ProveidorId, .Descripcio = "fac " & prov.Nom, .Data = Today, .NumVenciments = 2}
         f.LiniesFactura.Add(New FacturaProLin With {.Linia = 1, .Quantitat = 1, .Preu = 100})
+        General.Actualitza(f) ' a new invoice gets the first supplier: then saved with the new one
+        f.Proveidor = prov
+        f.ProveidorId = prov.ProveidorId
         General.Actualitza(f)
         General.FacturarFacturaPro(f.FacturaProId)
         Return New Facturada With {.FacturaProId = f.FacturaProId, .ProveidorId = prov.ProveidorId, .Descripcio = f.Descripcio, .Nom = prov.Nom,

@@ -1,10 +1,6 @@
 Imports System.Data.Entity
 Imports System.IO
-Imports System.Linq.Expressions
-Imports System.Reflection
-Imports AppGestio
 Imports AppGestio.DataLayer
-Imports Newtonsoft.Json
 
 ''' <summary>
 ''' The one AppDomain of the test process in which the tests' AppGestio work runs (General, the EF model): it reads the
@@ -15,9 +11,7 @@ Public Class GestioDomain
     Inherits MarshalByRefObject
 
     Private Shared ReadOnly Domain As New Lazy(Of AppDomain)(AddressOf Open)
-    Private Shared ReadOnly Caller As New Lazy(Of GestioDomain)(AddressOf Worker(Of GestioDomain))
-    Private Shared ReadOnly Settings As New JsonSerializerSettings With {
-        .PreserveReferencesHandling = PreserveReferencesHandling.Objects, .ObjectCreationHandling = ObjectCreationHandling.Replace}
+    Private Shared ReadOnly Runner As New Lazy(Of GestioDomain)(AddressOf Worker(Of GestioDomain))
 
     Public Sub New()
         Database.SetInitializer(Of ServiceWCFContext)(Nothing) ' the site migrates it
@@ -35,40 +29,13 @@ Public Class GestioDomain
         Return CType(Domain.Value.CreateInstanceAndUnwrap(GetType(T).Assembly.FullName, GetType(T).FullName), T)
     End Function
 
-    ''' <summary>
-    ''' Runs the call, to a Shared method (General's, or a test's own on the EF model), in the domain. The values and the
-    ''' result cross as JSON, the result as far as it is loaded; what the call changes in an argument object comes back into it.
-    ''' </summary>
-    Public Shared Function Run(Of T)(ByVal [call] As Expression(Of Func(Of T))) As T
-        Dim body = CType([call].Body, MethodCallExpression)
-        Dim args = body.Arguments.Select(Function(a) Expression.Lambda(Of Func(Of Object))(Expression.Convert(a, GetType(Object))).Compile()()).ToArray()
-        Dim answer = Caller.Value.Invoke(body.Method, args.Select(Function(a) JsonConvert.SerializeObject(a, Settings)).ToArray())
-        For i = 0 To args.Length - 1
-            If args(i) IsNot Nothing AndAlso Not args(i).GetType().IsValueType AndAlso TypeOf args(i) IsNot String Then JsonConvert.PopulateObject(answer(i + 1), args(i), Settings)
-        Next
-        Return JsonConvert.DeserializeObject(Of T)(answer(0), Settings)
+    ''' <summary>Runs body (a lambda that captures nothing: its values come in args) in the domain; gives its result.</summary>
+    Public Shared Function Run(ByVal body As Func(Of Object(), Object), ParamArray args() As Object) As Object
+        Return Runner.Value.Call(body, args)
     End Function
 
-    ''' <summary>In the domain: the method's result, then its arguments after the call, as JSON.</summary>
-    Public Function Invoke(ByVal method As MethodInfo, ByVal values() As String) As String()
-        Dim types = method.GetParameters().Select(Function(p) p.ParameterType).ToArray()
-        Dim args = values.Select(Function(v, i) JsonConvert.DeserializeObject(v, types(i), Settings)).ToArray()
-        Dim result = method.Invoke(Nothing, args)
-        Dim lazy = General.ctx.Configuration.LazyLoadingEnabled
-        General.ctx.Configuration.LazyLoadingEnabled = False
-        Try
-            Return {result}.Concat(args).Select(Function(o) JsonConvert.SerializeObject(o, Settings)).ToArray()
-        Finally
-            General.ctx.Configuration.LazyLoadingEnabled = lazy
-        End Try
-    End Function
-
-    ''' <summary>In the domain: the row of type T with this key as stored now, read by a context of its own, or Nothing.</summary>
-    Public Shared Function Stored(Of T As Class)(ByVal id As Long) As T
-        Using db As New ServiceWCFContext
-            db.Configuration.ProxyCreationEnabled = False
-            Return db.Set(Of T).Find(id)
-        End Using
+    Public Function [Call](ByVal body As Func(Of Object(), Object), ByVal args() As Object) As Object
+        Return body(args)
     End Function
 
     Public Overrides Function InitializeLifetimeService() As Object
