@@ -483,7 +483,8 @@ Public Class General
 
 #Region "Cobraments"
     Public Shared Function GetcobramentsList(DataInicial As Date, DataFinal As Date, Optional estat As EnumEstatsTransaccio = 255, Optional clientId As Int32 = -1) As List(Of Cobrament)
-        Dim query = ctx.COBRAMENTS.Where(Function(x) x.DataVenciment >= New Date(DataInicial.Year, DataInicial.Month, DataInicial.Day, 0, 0, 0) And x.DataVenciment <= New Date(DataFinal.Year, DataFinal.Month, DataFinal.Day, 23, 59, 59))
+        Dim DataIni As Date = DataInicial.Date, DataFi As Date = DataFinal.Date.AddDays(1)
+        Dim query = ctx.COBRAMENTS.Where(Function(x) x.DataVenciment >= DataIni AndAlso x.DataVenciment < DataFi)
         If estat <> 255 Then
             query = query.Where(Function(x) x.Estat = estat)
         End If

@@ -17,4 +17,16 @@ Public Class MvcApplication
         General.ctx.Database.Initialize(False)
     End Sub
 
+    ''' <summary>
+    ''' The texts (My.Resources.Recursos) in the language chosen with Home/ChangeCulture, its cookie lang; only the UI
+    ''' culture, since the culture that parses forms and values stays. No cookie, or an empty or unknown lang: the default.
+    ''' </summary>
+    Sub Application_BeginRequest()
+        Try
+            Dim lang = Request.Cookies("lang")?.Value
+            If lang <> "" Then Threading.Thread.CurrentThread.CurrentUICulture = Globalization.CultureInfo.GetCultureInfo(lang)
+        Catch ex As Globalization.CultureNotFoundException
+        End Try
+    End Sub
+
 End Class

@@ -111,6 +111,15 @@ Public Class AppGestioTests
     End Sub
 
     <Fact>
+    Public Sub Home_ChangeCulture_ThePagesShowTheTextsOfTheChosenLanguage()
+        Dim browser = Site.Browser()
+        browser.GetAsync("/Home/ChangeCulture?lang=es").Wait()
+        Assert.Contains("<h2>Iniciar sesi&#243;n</h2>", browser.GetStringAsync("/Account/Login").Result)
+        browser.GetAsync("/Home/ChangeCulture?lang=ca").Wait()
+        Assert.Contains("<h2>Iniciar sessi&#243;</h2>", browser.GetStringAsync("/Account/Login").Result)
+    End Sub
+
+    <Fact>
     Public Sub Account_LoginThroughGeneralLogin_WrongOrEmptyShowsForm_LogOffSignsOut()
         Dim browser = Site.Browser()
         Dim name = Site.NewUser("Secret1")
@@ -137,12 +146,12 @@ Public Class AppGestioTests
     Public Sub Account_RegisterMakesTheFirstAdministratorOnly()
         Dim first = "a" & Guid.NewGuid().ToString("N").Substring(0, 12)
         Dim second = first & "b"
+        Dim admins = Site.Sql("SELECT GROUP_CONCAT(UsuariId) FROM USUARIS WHERE Tipus = 1") ' made common users while the test runs
         Try
-            If CLng(Site.Sql("SELECT COUNT(*) FROM USUARIS WHERE Tipus = 1")) = 0 Then
-                Dim made = PostForm(Site.Browser(), "/Account/Register", "/Account/Register", "UserName", first, "Password", "secret1", "ConfirmPassword", "secret1")
-                Assert.Equal("/", made.Headers.Location.OriginalString)
-                Assert.Equal(1L, CLng(Site.Sql("SELECT COUNT(*) FROM USUARIS WHERE NomUsuari = @p0 AND Tipus = 1", first)))
-            End If
+            Site.Sql("UPDATE USUARIS SET Tipus = 0 WHERE FIND_IN_SET(UsuariId, @p0)", admins)
+            Dim made = PostForm(Site.Browser(), "/Account/Register", "/Account/Register", "UserName", first, "Password", "secret1", "ConfirmPassword", "secret1")
+            Assert.Equal("/", made.Headers.Location.OriginalString)
+            Assert.Equal(1L, CLng(Site.Sql("SELECT COUNT(*) FROM USUARIS WHERE NomUsuari = @p0 AND Tipus = 1", first)))
             Dim browser = Site.Browser()
             Assert.Equal("/Account/Login", browser.GetAsync("/Account/Register").Result.Headers.Location.OriginalString)
             Dim refused = PostForm(browser, "/Account/Login", "/Account/Register", "UserName", second, "Password", "secret1", "ConfirmPassword", "secret1")
@@ -150,6 +159,7 @@ Public Class AppGestioTests
             Assert.Equal(0L, CLng(Site.Sql("SELECT COUNT(*) FROM USUARIS WHERE NomUsuari = @p0", second)))
         Finally
             Site.Sql("DELETE FROM USUARIS WHERE NomUsuari IN (@p0, @p1)", first, second)
+            Site.Sql("UPDATE USUARIS SET Tipus = 1 WHERE FIND_IN_SET(UsuariId, @p0)", admins)
         End Try
     End Sub
 

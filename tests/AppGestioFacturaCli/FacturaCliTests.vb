@@ -169,6 +169,16 @@ Public Class FacturaCliTests
     End Sub
 
     <Fact>
+    Public Sub General_GetcobramentsList_GivesTheCollectionsDueBetweenTheDates_TheLastDayIncluded()
+        Dim a = Site.NewFactura()
+        Action("Acceptar", a)
+        Action("Facturar", a)
+        Site.Sql("UPDATE COBRAMENTS SET DataVenciment = ELT(Numero, '2030-06-01', '2030-06-30 23:30', '2030-07-01') WHERE FacturaCliId = @p0", a)
+        Assert.Equal("1,2", GestioDomain.Run(Function(x) String.Join(",", General.GetcobramentsList(#6/1/2030#, #6/30/2030#).
+                                                 Where(Function(c) c.FacturaCliId = CLng(x(0))).Select(Function(c) c.Numero).OrderBy(Function(n) n)), a))
+    End Sub
+
+    <Fact>
     Public Sub Edit_SavesTheHeaderAndKeepsTheLines_AnInvalidFormIsShownAgain()
         Dim id = Site.NewFactura(), url = "/FacturaCli/Edit/" & id
         Assert.Contains("id=""suma"">130.00<", Site.Get("/FacturaCli/Details/" & id))
