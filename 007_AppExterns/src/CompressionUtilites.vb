@@ -15,26 +15,23 @@ Public NotInheritable Class CompressionUtilites
     ''' <summary>
     ''' Takes a string as an input and returns a Base64 string that represents a GZipStream Compressed input.
     ''' </summary>
-    ''' <param name="data">The Base64 String to be compressed</param>
+    ''' <param name="data">The String to be compressed</param>
     ''' <returns>A compressed string of data</returns>
     Public Shared Function ZipCompress(data As String) As String
-        ' The input must be Base64 text of GZip data; the decompressed bytes are read back as
-        ' UTF-16 text.
-        Dim bytData() As Byte = System.Convert.FromBase64String(data)
-        Using zip As GZipStream = New GZipStream(New MemoryStream(bytData), CompressionMode.Decompress, False)
-            Return Encoding.Unicode.GetString(ReadAllBytes(zip))
-        End Using
+        ' The text's UTF-16 bytes are compressed, and ZipDeCompress(String) reads them back.
+        Dim bytData() As Byte = Encoding.Unicode.GetBytes(data)
+        Return Convert.ToBase64String(ZipCompress(bytData))
     End Function
 
     ''' <summary>
-    ''' Takes a string as an input and returns a Base64 string that represents a GZipStream DeCompressed input
+    ''' Takes a Base64 string of GZipStream Compressed input (as ZipCompress gives it) and returns the DeCompressed string
     ''' </summary>
     ''' <param name="data">The Base64 String to be decompressed</param>
     ''' <returns>A decompressed string of data</returns>
     Public Shared Function ZipDeCompress(data As String) As String
-        Dim bytData() As Byte = Encoding.Unicode.GetBytes(data)
+        Dim bytData() As Byte = System.Convert.FromBase64String(data)
         Using zip As GZipStream = New GZipStream(New MemoryStream(bytData), CompressionMode.Decompress, False)
-            Return Convert.ToBase64String(ReadAllBytes(zip))
+            Return Encoding.Unicode.GetString(ReadAllBytes(zip))
         End Using
     End Function
 
@@ -153,13 +150,20 @@ Public NotInheritable Class CompressionUtilites
         ' length is big enough.
         Dim compressed() As Byte = New Byte(input.Length - 1) {}
 
+        Dim total As Int32 = 0
+
         Using decryptor As CryptoStream = New CryptoStream(New MemoryStream(input), rijndael.CreateDecryptor(key, iv), CryptoStreamMode.Read)
 
-            decryptor.Read(compressed, 0, compressed.Length)
+            ' A read may return fewer bytes than asked: read until the stream ends.
+            Dim read As Int32
+            Do
+                read = decryptor.Read(compressed, total, compressed.Length - total)
+                total = total + read
+            Loop While read > 0
 
         End Using
 
-        Using zip As GZipStream = New GZipStream(New MemoryStream(compressed), CompressionMode.Decompress, False)
+        Using zip As GZipStream = New GZipStream(New MemoryStream(compressed, 0, total), CompressionMode.Decompress, False)
 
             Return ReadAllBytes(zip)
 
@@ -179,8 +183,8 @@ Public NotInheritable Class CompressionUtilites
 
         Dim read As Int32
 
-        ' Reads in chunks of 100 bytes. The buffer doubles when the next chunk would not fit, and
-        ' reading stops at the first read that returns fewer than 100 bytes.
+        ' Reads in chunks of up to 100 bytes. The buffer doubles when the next chunk would not fit, and
+        ' reading stops at the first read that returns no bytes (a read may return fewer than asked).
         Dim size As Int32 = 100
 
         Dim buffer() As Byte = New Byte(size - 1) {}
@@ -203,12 +207,12 @@ Public NotInheritable Class CompressionUtilites
 
             read = zip.Read(buffer, fill, size)
 
-            ' Example: a 250 byte stream reads 100, 100 and 50 bytes. The buffer grows from 100 to
+            ' Example: a 250 byte stream reads 100, 100, 50 and 0 bytes. The buffer grows from 100 to
             ' 200 to 400, and 250 bytes are returned.
-            fill = fill + size
+            fill = fill + read
 
             total = total + read
-        Loop While read = size
+        Loop While read > 0
 
         Dim result() As Byte = New Byte(total - 1) {}
 
@@ -228,9 +232,9 @@ Public NotInheritable Class CompressionUtilites
         Dim ascEncoding As ASCIIEncoding = New ASCIIEncoding()
         Dim bytes As Byte() = ascEncoding.GetBytes(value)
         If length > 0 Then
-            ' ReDim takes an upper bound, so the array ends up with length + 1 bytes, cut off or
-            ' padded with zeros. For example, length 8 gives 9 bytes.
-            ReDim Preserve bytes(length)
+            ' ReDim takes an upper bound, so length - 1 gives length bytes, cut off or padded with
+            ' zeros. For example, length 8 gives 8 bytes.
+            ReDim Preserve bytes(length - 1)
         End If
         Return bytes
     End Function

@@ -61,6 +61,7 @@ Public Class AppExternsSiteTests
         Assert.Equal("203.0.113.7", AppExternsSite.GetPage("AspUtilites", "203.0.113.7").Split("|"c)(1))
         Assert.Equal("/", AspUtilites.FullyQualifiedApplicationPath())
         Assert.EndsWith("window.location.href = '/default.aspx'", AspUtilites.ClientSideScript_ConfirmMsgAndRedirect("m"))
+        Assert.StartsWith("confirm('L\u0027import \""5\""\n');", AspUtilites.ClientSideScript_ConfirmMsgAndRedirect("L'import ""5""" & vbLf))
     End Sub
 End Class
 

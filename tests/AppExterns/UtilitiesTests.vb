@@ -30,9 +30,17 @@ Public Class CompressionUtilitesTests
     End Sub
 
     <Fact>
-    Public Sub StringAsciiToBytesPadsOrCutsToLengthPlusOne()
-        Assert.Equal(New Byte() {97, 98, 99, 0, 0}, CompressionUtilites.StringAsciiToBytes("abc", 4))
-        Assert.Equal(Encoding.ASCII.GetBytes("abcde"), CompressionUtilites.StringAsciiToBytes("abcdefgh", 4))
+    Public Sub ZipCompressRoundTripsText()
+        Dim text = "Factura 7: L'import és 1.234,56 €" & String.Join(",", Enumerable.Range(0, 300))
+        Dim zipped = CompressionUtilites.ZipCompress(text)
+        Assert.True(Convert.FromBase64String(zipped).Length < Encoding.Unicode.GetByteCount(text))
+        Assert.Equal(text, CompressionUtilites.ZipDeCompress(zipped))
+    End Sub
+
+    <Fact>
+    Public Sub StringAsciiToBytesPadsOrCutsToLength()
+        Assert.Equal(New Byte() {97, 98, 99, 0}, CompressionUtilites.StringAsciiToBytes("abc", 4))
+        Assert.Equal(Encoding.ASCII.GetBytes("abcd"), CompressionUtilites.StringAsciiToBytes("abcdefgh", 4))
         Assert.Equal(Encoding.ASCII.GetBytes("abcdefgh"), CompressionUtilites.StringAsciiToBytes("abcdefgh"))
     End Sub
 

@@ -57,7 +57,7 @@ Public NotInheritable Class AspUtilites
     ''' <returns>javascript client-side snippet</returns>
     Public Shared Function ClientSideScript_ConfirmMsgAndRedirect(ByVal mensaje As String, Optional ByVal redirectPage As String = "default.aspx") As String
         Dim sbConfirm As StringBuilder = New StringBuilder()
-        sbConfirm.AppendFormat("confirm('{0}');", mensaje)
+        sbConfirm.AppendFormat("confirm('{0}');", HttpUtility.JavaScriptStringEncode(mensaje))
         sbConfirm.AppendLine()
         ' redirectPage is relative to the application root. The redirect runs whatever the user
         ' answers.
