@@ -85,9 +85,9 @@ Friend NotInheritable Class DAOFactory
 
             ' comprovem el resultat
             If oCmd.ExecuteNonQuery() = 1 Then
-                ' agafem el id maxim del proveidor
+                ' agafem el id que ha generat aquest insert (no el maxim del proveidor, que pot ser d'una altra pujada)
                 oCmd.Parameters.Clear()
-                oCmd.CommandText = "SELECT MAX(Id) FROM dbo.document where proveidorId=" & ProveidorID
+                oCmd.CommandText = "SELECT @@IDENTITY"
                 lResult = CLng(oCmd.ExecuteScalar())
             Else
                 lResult = -1
@@ -251,6 +251,8 @@ Friend NotInheritable Class DAOFactory
 
 
     Public Shared Function SetAvisosRespostes(ByVal oLista As List(Of RespostaAvis)) As Boolean
+        ' False when any answer could not be recorded; the others are still recorded.
+        Dim bRet As Boolean = True
 
         Try
             'emplenem la llista de paràmetres
@@ -269,7 +271,7 @@ Friend NotInheritable Class DAOFactory
                     oCmd.Parameters.AddWithValue("@id", oConfiguracio.idTransaccio)
                     oCmd.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    bRet = False
                 End Try
             Next
 
@@ -277,7 +279,7 @@ Friend NotInheritable Class DAOFactory
             Return False
         End Try
 
-        Return True
+        Return bRet
 
     End Function
 

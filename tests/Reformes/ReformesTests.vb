@@ -172,5 +172,8 @@ Public Class ReformesTests
         Const Stamp = "SELECT CONCAT_WS('|', TIMESTAMPDIFF(MINUTE, UltimaReclamacio, NOW()), Enviat, Missatge) FROM {0} WHERE Id=@p0"
         Assert.Equal("0|1|enviat", F.Sql(String.Format(Stamp, "COBRAMENTS"), cobrament))
         Assert.Equal("0|0|error smtp", F.Sql(String.Format(Stamp, "PAGAMENTS"), pagament))
+
+        ' An answer that can't be recorded (no sent flag) makes the call False.
+        Assert.False(F.Client.SetAvisosRespostes({New Reformes.RespostaAvis With {.TipusAvis = Reformes.EnumTipusAvis.Client, .idTransaccio = CInt(cobrament)}}))
     End Sub
 End Class
