@@ -73,14 +73,15 @@ Public Class Form1
             ' the two lines above.
             EstatDelServei()
         Catch Inv As InvalidOperationException
-            ' A permission failure is recognised only by the English text "Access is denied" in
-            ' the exception. Any other InvalidOperationException is reported as not installed, and
-            ' the function still returns True.
-            If Inv.ToString.Contains("Access is denied") Then
+            ' A permission failure is recognised by the service manager's error code (AccesDenegat).
+            ' Any other InvalidOperationException is reported as not installed, and the function
+            ' returns False.
+            If AccesDenegat(Inv) Then
                 MessageBox.Show("No tiene permisos para iniciar el servicio.", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Else
                 MessageBox.Show("El Servicio no está instalado.", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
+            Return False
         Catch ex As Exception
             WindowsEvents_Add("Iniciar Servicio", ex.ToString, EventLogEntryType.Error)
             MessageBox.Show(ex.ToString, My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -100,6 +101,7 @@ Public Class Form1
             sbMensaje.AppendLine("No puede continuar con el proceso. Revise la instalación.")
             WindowsEvents_Add("InstalarServicio", sbMensaje.ToString, EventLogEntryType.Error)
             MessageBox.Show(sbMensaje.ToString, "Error al instalar el servicio", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
         End If
 
         Try
@@ -107,21 +109,23 @@ Public Class Form1
 
                 ' Uninstalling a service that is not installed returns at once with no message.
                 If EstatDelServei() = EstatsServei.NoInstalat Then Return
-                Dim p As Process = Process.Start(pathFileService, "/uninstall")
-                p.WaitForExit()
-                ' The success entry is written as soon as the process exits, whatever its exit
-                ' code.
+                Using p As Process = Process.Start(pathFileService, "/uninstall")
+                    p.WaitForExit()
+                    ' A failure exit code goes to the error message below.
+                    If p.ExitCode <> 0 Then Throw New Exception(String.Format("{0} /uninstall ha terminado con el código {1}.", pathFileService, p.ExitCode))
+                End Using
                 WindowsEvents_Add("InstalarServicio", "Desinstalacion del servicio de comunicaciones realizada correctamente", EventLogEntryType.Information)
                 If Not bOmitirMsg Then
                     MessageBox.Show("Desinstalacion del servicio de comunicaciones realizada correctamente", "Desinstalar servicio", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             Else
 
-                Dim p As Process = Process.Start(pathFileService, "/install")
-                p.WaitForExit()
+                Using p As Process = Process.Start(pathFileService, "/install")
+                    p.WaitForExit()
+                End Using
             End If
         Catch Inv As InvalidOperationException
-            If Inv.ToString.Contains("Access is denied") Then
+            If AccesDenegat(Inv) Then
                 MessageBox.Show("No tiene permisos para detener el servicio.", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 WindowsEvents_Add("InstalarServicio", "No tiene permisos para detener el servicio.: " & Inv.ToString, EventLogEntryType.Warning)
             Else
@@ -159,14 +163,25 @@ Public Class Form1
             btnIniciar.Enabled = True
             EstatDelServei()
         Catch Inv As InvalidOperationException
-            ' Other InvalidOperationException cases are ignored without any message or log entry.
-            If Inv.ToString.Contains("Access is denied") Then
+            If AccesDenegat(Inv) Then
                 MessageBox.Show("No tiene permisos para detener el servicio. Hable con el administrador del sistema.", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Else
+                WindowsEvents_Add("Parar servicio", Inv.ToString, EventLogEntryType.Warning)
+                MessageBox.Show(Inv.Message, My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Catch ex As Exception
             WindowsEvents_Add("Parar servicio", ex.ToString, EventLogEntryType.Warning)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' True when the service manager refused for lack of rights (ERROR_ACCESS_DENIED), whatever the
+    ''' language of its message.
+    ''' </summary>
+    Private Shared Function AccesDenegat(Inv As InvalidOperationException) As Boolean
+        Dim w32 = TryCast(Inv.InnerException, System.ComponentModel.Win32Exception)
+        Return w32 IsNot Nothing AndAlso w32.NativeErrorCode = 5
+    End Function
 
     Private Sub btnIniciar_Click(sender As Object, e As EventArgs) Handles btnIniciar.Click
         IniciarServicio()

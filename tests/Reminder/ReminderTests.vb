@@ -162,6 +162,16 @@ Public Class ReminderTests
                        Assert.Equal("Servicio parado", estat(f))
                        Assert.False(File.Exists(lock))
                        Click(f, "btnIniciar")
+                       ' An uninstall that exits with a failure code is reported as failed, and the service stays.
+                       File.Move(ReminderFixture.Exe, ReminderFixture.Exe & ".bak")
+                       Try
+                           File.WriteAllText(ReminderFixture.Exe, "#!/bin/sh" & vbLf & "exit 1" & vbLf)
+                           Process.Start("chmod", "+x " & ReminderFixture.Exe).WaitForExit()
+                           Assert.StartsWith("No se pudo desinstalar el servicio.", Click(f, "btnDesinstalar"))
+                       Finally
+                           File.Delete(ReminderFixture.Exe) : File.Move(ReminderFixture.Exe & ".bak", ReminderFixture.Exe)
+                       End Try
+                       Assert.Equal("Servicio iniciado", estat(f))
                        Assert.Equal("Desinstalacion del servicio de comunicaciones realizada correctamente", Click(f, "btnDesinstalar"))
                        Assert.Equal("Servicio no instalado", estat(f))
                    Finally
