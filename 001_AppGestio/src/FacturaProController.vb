@@ -66,6 +66,7 @@ Public Class FacturaProController
     '--- Details: Detall de la factura
     '-----------------------------------------------------------------------------------------
     <HttpPost()> _
+    <ValidateAntiForgeryToken()> _
     Function Details(ByVal P As FacturaPro, ByVal boton As String, ByVal collection As FormCollection) As ActionResult
 
         '== Processar botons
@@ -96,6 +97,9 @@ Public Class FacturaProController
         Catch
         End Try
 
+        ' la factura de la sessió ja no existeix (o la sessió ha caducat)
+        If P Is Nothing Then Return HttpNotFound()
+
         Session("currFacPro") = P.FacturaProId
         ViewData("proveidors") = General.GetProveidorList("nom", "")
 
@@ -122,9 +126,10 @@ Public Class FacturaProController
 
     '-----------------------------------------------------------------------------------------
     '--- UpdateRecord: per a actualitzar el detall de la factura
-    '--- (dades cridades des del jquery: per a d'afegir .../FacturaPro/UpdateRecord?Linia=3&desc=TestFile&Quantitat=2&Preu=1&PercIVA=0)
+    '--- (dades enviades amb POST des del jquery, amb el testimoni antifalsificació: per a d'afegir Linia=3&desc=TestFile&Quantitat=2&Preu=1&PercIVA=0)
     '-----------------------------------------------------------------------------------------
-    <HttpGet()> _
+    <HttpPost()> _
+    <ValidateAntiForgeryToken()> _
     Function UpdateRecord(ByVal Linia As Byte, ByVal Desc As String, ByVal Quantitat As Single, ByVal preu As Double, ByVal PercIva As Single) As JsonResult
 
         Dim ret As Boolean = False
@@ -152,9 +157,10 @@ Public Class FacturaProController
 
     '-----------------------------------------------------------------------------------------
     '--- DeleteRecord: per a eliminar la línia
-    '--- (dades cridades des del jquery: .../FacturaPro/DeleteRecord?Linia=1)
+    '--- (dades enviades amb POST des del jquery, amb el testimoni antifalsificació: Linia=1)
     '-----------------------------------------------------------------------------------------
-    <HttpGet()> _
+    <HttpPost()> _
+    <ValidateAntiForgeryToken()> _
     Function DeleteRecord(ByVal Linia As Byte) As JsonResult
 
         Dim ret As Boolean = False
@@ -283,9 +289,9 @@ Public Class FacturaProController
     '--- LlegirPendents: legir les factures llegides i posar-les com a pendents de revisar 
     '-----------------------------------------------------------------------------------------
     Public Function LlegirPendents() As ActionResult
-        Dim db As New ServiceWCFContext
-
-        Return View((From d In db.DOCUMENTS Where d.Estat = 0))
+        Using db As New ServiceWCFContext
+            Return View((From d In db.DOCUMENTS Where d.Estat = 0).ToList())
+        End Using
 
     End Function
 
@@ -339,6 +345,7 @@ Public Class FacturaProController
     '--- DenegarFile: Denegar mostrant comentari per correu electrònic 
     '-----------------------------------------------------------------------------------------
     <HttpPost()> _
+    <ValidateAntiForgeryToken()> _
     Function DenegarFile(ByVal dfm As DenegarFileModel) As ActionResult
 
         General.DenegarFile(dfm.Id, dfm.Comentario, dfm.EnviarMail)

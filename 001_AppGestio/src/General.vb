@@ -100,7 +100,7 @@ Public Class General
 
         Try
             usu = GetUsuariByName(UserName)
-            If usu.NomUsuari.ToLower = "administrador" OrElse usu.Nom.ToLower = "admin" Then
+            If usu.NomUsuari.ToLower = "administrador" OrElse usu.NomUsuari.ToLower = "admin" Then
                 Return True
             End If
             If (usu.Tipus.HasValue) Then
@@ -170,8 +170,8 @@ Public Class General
                 ctx.CLIENTS.Add(cli)
             Else
                 cli.FromObject(client)
+                ctx.Entry(cli).State = EntityState.Modified
             End If
-            ctx.Entry(cli).State = EntityState.Modified
         End If
         ctx.SaveChanges()
         Return True
@@ -216,7 +216,8 @@ Public Class General
                 Return False
             End If
 
-            pressupost = GetPressupostById(pressupost.PressupostId)
+            ' un pressupost nou (id negatiu) encara no és a la base de dades: es desa a continuació
+            pressupost = If(GetPressupostById(pressupost.PressupostId), pressupost)
 
             If (pressupost.LiniesPressupost Is Nothing) Then
                 pressupost.LiniesPressupost = New List(Of PressupostLin)
@@ -224,11 +225,11 @@ Public Class General
                 maxLinia = pressupost.LiniesPressupost.Select(Function(x) x.Linia).Max + 1
             End If
             If pressupost.PressupostId < 0 Then
-                Actualitza(pressupost)
+                If Not Actualitza(pressupost) Then Return False
             End If
             pressupost.LiniesPressupost.Add(New PressupostLin With {.Linia = maxLinia, .PressupostId = pressupost.PressupostId, .Pressupost = pressupost, .Quantitat = 1, .Preu = 0})
 
-            Actualitza(pressupost)
+            If Not Actualitza(pressupost) Then Return False
 
             Return True
         Catch ex As Exception
@@ -243,7 +244,7 @@ Public Class General
                 Dim newPressupost As Pressupost
                 newPressupost = pressupost
                 newPressupost.PressupostId = GetNewIdPressupost()
-                newPressupost.ClientId = ctx.CLIENTS.Select(Function(c) c.ClientId).FirstOrDefault
+                If ctx.CLIENTS.Find(newPressupost.ClientId) Is Nothing Then newPressupost.ClientId = ctx.CLIENTS.Select(Function(c) c.ClientId).FirstOrDefault
                 ctx.PRESSUPOSTOS.Add(newPressupost)
             Else
                 Dim curPressupost As Pressupost
@@ -436,6 +437,9 @@ Public Class General
                 f.Cobraments = New List(Of Cobrament)
                 Dim ValCobramentAnterior As Double = 0
                 Dim ValCobrament As Double
+                If f.NumVenciments = 0 Then
+                    f.NumVenciments = 1
+                End If
                 For i As Int32 = 1 To f.NumVenciments
                     If (i < f.NumVenciments) Then
                         ValCobrament = (f.Import * 100 \ f.NumVenciments) / 100
@@ -667,7 +671,7 @@ Public Class General
             Dim newFactura As FacturaPro
             newFactura = factura
             newFactura.FacturaProId = GetNewIdFacturaPro()
-            newFactura.Proveidor = ctx.PROVEIDORS.Select(Function(PR) PR).FirstOrDefault()
+            newFactura.Proveidor = If(ctx.PROVEIDORS.Find(newFactura.ProveidorId), ctx.PROVEIDORS.Select(Function(PR) PR).FirstOrDefault())
             newFactura.ProveidorId = newFactura.Proveidor.ProveidorId
             ctx.FACTURES_PRO.Add(newFactura)
         Else
@@ -677,7 +681,7 @@ Public Class General
                 Dim newFactura As FacturaPro
                 newFactura = factura
                 newFactura.FacturaProId = GetNewIdFacturaPro()
-                newFactura.Proveidor = ctx.PROVEIDORS.Select(Function(PR) PR).FirstOrDefault()
+                newFactura.Proveidor = If(ctx.PROVEIDORS.Find(newFactura.ProveidorId), ctx.PROVEIDORS.Select(Function(PR) PR).FirstOrDefault())
                 newFactura.ProveidorId = newFactura.Proveidor.ProveidorId
                 ctx.FACTURES_PRO.Add(newFactura)
             Else
@@ -823,7 +827,7 @@ Public Class General
                 .FacturaProId = GetNewIdFacturaPro()
                 .Descripcio = Recursos.camps_factura & " " & .FacturaProId
             End With
-            factura.LiniesFactura.Add(New FacturaProLin With {.Descripcio = factura.Descripcio, .FacturaPro = factura, .FacturaProId = factura.FacturaProId, .Linia = 1, .PercDescompte = 0, .Quantitat = 1, .PercIVA = 0.21, .Preu = d.Import / (1.0 + .PercIVA)})
+            factura.LiniesFactura.Add(New FacturaProLin With {.Descripcio = factura.Descripcio, .FacturaPro = factura, .FacturaProId = factura.FacturaProId, .Linia = 1, .PercDescompte = 0, .Quantitat = 1, .PercIVA = 21, .Preu = d.Import / (1.0 + .PercIVA / 100.0)})
             ctx.FACTURES_PRO.Add(factura)
             ctx.SaveChanges()
             Return factura

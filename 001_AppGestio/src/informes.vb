@@ -16,7 +16,7 @@ Public Class InformeLlibreIVA
     <DataMember()>
     Public Property Repercutit As Double
     <DataMember()>
-    Public ReadOnly Property Total As Double
+    Public Property Total As Double
         Get
             Dim ret As Double
             Try
@@ -29,6 +29,9 @@ Public Class InformeLlibreIVA
             Return ret
 
         End Get
+        ' computed: the private setter is there only because the data contract serializer needs one
+        Private Set(value As Double)
+        End Set
     End Property
 
 End Class
@@ -65,13 +68,15 @@ Public Class InformeEstadistFact
     <DataMember()>
     Public Property Mes12 As Double = 0
     <DataMember()>
-    Public ReadOnly Property Total As Double
+    Public Property Total As Double
         Get
             ' Months left unset count as 0, so a partial year still totals, e.g. Mes1 100 plus
             ' Mes2 50 gives 150.
             Return Me.Mes1 + Me.Mes2 + Me.Mes3 + Me.Mes4 + Me.Mes5 + Me.Mes6 + Me.Mes7 + Me.Mes8 + Me.Mes9 + Me.Mes10 + Me.Mes11 + Me.Mes12
         End Get
 
+        Private Set(value As Double)
+        End Set
     End Property
 End Class
 

@@ -143,6 +143,17 @@ Public Class AppGestioTests
     End Sub
 
     <Fact>
+    Public Sub General_IsAdmin_GoesByTheStoredRoleNotTheDisplayName()
+        Dim name = Site.NewUser("pw1234")
+        Try
+            Site.Sql("UPDATE USUARIS SET Nom = 'admin' WHERE NomUsuari = @p0", name)
+            Assert.False(CBool(GestioDomain.Run(Function(a) AppGestio.General.IsAdmin(CStr(a(0))), name)))
+        Finally
+            Site.Sql("DELETE FROM USUARIS WHERE NomUsuari = @p0", name)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Account_RegisterMakesTheFirstAdministratorOnly()
         Dim first = "a" & Guid.NewGuid().ToString("N").Substring(0, 12)
         Dim second = first & "b"
@@ -163,4 +174,28 @@ Public Class AppGestioTests
         End Try
     End Sub
 
+End Class
+
+Public Class ModelContractTests
+    ''' <summary>Invoices, quotes and reports, computed totals included, go through the data contract serializer (as a service returns them).</summary>
+    <Fact>
+    Public Sub InvoicesQuotesAndReportsGoThroughTheDataContractSerializer()
+        Dim pro As New AppGestio.ModelLayer.FacturaPro With {.PercDescompte = 10}
+        pro.LiniesFactura.Add(New AppGestio.ModelLayer.FacturaProLin With {.Quantitat = 2, .Preu = 50, .PercIVA = 21})
+        Dim values = New Object() {pro, New AppGestio.ModelLayer.FacturaCli, New AppGestio.ModelLayer.Pressupost,
+                                   New AppGestio.InformeLlibreIVA With {.Repercutit = 210, .Suportat = 84}, New AppGestio.InformeEstadistFact With {.Mes1 = 100, .Mes2 = 50}}
+        Dim xml = values.Select(Function(v)
+                                    Dim dcs As New Runtime.Serialization.DataContractSerializer(v.GetType())
+                                    Using ms As New MemoryStream
+                                        dcs.WriteObject(ms, v)
+                                        ms.Position = 0
+                                        Assert.IsType(v.GetType(), dcs.ReadObject(ms))
+                                        Return Text.Encoding.UTF8.GetString(ms.ToArray())
+                                    End Using
+                                End Function).ToList()
+        Assert.Contains("<IVALinia>21</IVALinia>", xml(0))
+        Assert.Contains("<Descompte>10</Descompte>", xml(0))
+        Assert.Contains("<Total>126</Total>", xml(3))
+        Assert.Contains("<Total>150</Total>", xml(4))
+    End Sub
 End Class

@@ -48,7 +48,7 @@ Public Class FacturaCliSite
     End Function
 
     ''' <summary>
-    ''' A new quote (max id + 1, as General gives them) of 3 collections and 10% discount, with lines 10 x 3 less 20% and 100 x 1 at 0.21 VAT (Suma 130,
+    ''' A new quote (max id + 1, as General gives them) of 3 collections and 10% discount, with lines 10 x 3 less 20% and 100 x 1 at 21% VAT (Suma 130,
     ''' IVA 26.04, Descompte 13, Import 150.04), accepted into a Generada invoice; returns the invoice's id.
     ''' </summary>
     Public Function NewFactura() As Long
@@ -56,7 +56,7 @@ Public Class FacturaCliSite
         Sql("INSERT INTO PRESSUPOSTOS (PressupostId, ClientId, EstatPressupost, Descripcio, Data, Usuari, PercDescompte, FormaPagament, NumVenciments) " &
             "SELECT @p0, MIN(ClientId), 0, 'FacturaCliTests', NOW(), 1, 10, 0, 3 FROM CLIENTS", id)
         Sql("INSERT INTO PRESSUPOSTOS_LIN (PressupostId, Linia, Descripcio, Quantitat, Preu, PercDescompte, PercIVA) " &
-            "VALUES (@p0, 1, 'Pintar', 3, 10, 20, 0.21), (@p0, 2, 'Enrajolar', 1, 100, 0, 0.21)", id)
+            "VALUES (@p0, 1, 'Pintar', 3, 10, 20, 21), (@p0, 2, 'Enrajolar', 1, 100, 0, 21)", id)
         Return CLng(GestioDomain.Run(Function(a) General.AcceptarPressupost(a(0)).FacturaCliId, id))
     End Function
 
@@ -147,6 +147,23 @@ Public Class FacturaCliTests
         Action("Facturar", b)
         Assert.Equal(EnumEstatsFactura.Facturada, Site.Estat(b))
         Assert.Equal(3L, CLng(Site.Sql("SELECT COUNT(*) FROM COBRAMENTS WHERE FacturaCliId = @p0", b)))
+        ' no due dates: one collection of the whole amount
+        Dim c = Site.NewFactura()
+        Site.Sql("UPDATE FACTURAS_CLI SET NumVenciments = 0 WHERE FacturaCliId = @p0", c)
+        Action("Acceptar", c)
+        Action("Facturar", c)
+        Assert.Equal(String.Format("1:150.04:{0:yyyy-MM-dd}:0", CDate(Site.Sql("SELECT Data FROM FACTURAS_CLI WHERE FacturaCliId = @p0", c))), Cobraments(c))
+    End Sub
+
+    <Fact>
+    Public Sub General_PressupostAddLinea_SavesANewQuoteForItsClientThenAddsTheLine()
+        Dim saved = GestioDomain.Run(Function(a)
+                                         Dim p As New Pressupost(-1) With {.ClientId = 2, .Data = Now, .Descripcio = "FacturaCliTests nou", .Usuari = 1, .NumVenciments = 1}
+                                         Dim ok = General.PressupostAddLinea(p)
+                                         Return String.Join("|", ok, p.PressupostId > 0, General.GetPressupostById(p.PressupostId).ClientId)
+                                     End Function)
+        Assert.Equal("True|True|2", saved)
+        Assert.Equal(1L, CLng(Site.Sql("SELECT COUNT(*) FROM PRESSUPOSTOS_LIN l JOIN PRESSUPOSTOS p USING (PressupostId) WHERE p.Descripcio = 'FacturaCliTests nou' AND p.PressupostId = (SELECT MAX(PressupostId) FROM PRESSUPOSTOS)")))
     End Sub
 
     <Fact>

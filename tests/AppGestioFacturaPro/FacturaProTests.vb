@@ -202,13 +202,15 @@ Public Class FacturaProTests
     <Fact>
     Public Sub Lines_UpdateRecordAddsOrChangesAndDeleteRecordRemoves_TotalsFollow()
         Dim id = S.NewFactura(Now, "Linies", 1)
-        S.Html("Edit/" & id)
+        ' as the page's jQuery sends them: POST with the page's anti-forgery token
+        Dim linia = Function(action As String, fields As String()) PostForm(S.Web, "Edit/" & id, action, fields).Content.ReadAsStringAsync().Result
 
-        Assert.Equal("{""value"":true}", S.Html("UpdateRecord?Linia=0&Desc=Rajoles&Quantitat=2&Preu=10.5&PercIva=0.21"))
-        Assert.Equal("{""value"":true}", S.Html("UpdateRecord?Linia=0&Desc=Sanefa&Quantitat=1&Preu=5&PercIva=0"))
-        Assert.Equal("{""value"":true}", S.Html("UpdateRecord?Linia=1&Desc=Rajoles&Quantitat=3&Preu=10&PercIva=0.5"))
-        Assert.Equal("{""value"":true}", S.Html("DeleteRecord?Linia=2"))
-        Assert.Equal("{""value"":false}", S.Html("DeleteRecord?Linia=2"))
+        Assert.Equal("{""value"":true}", linia("UpdateRecord", {"Linia", "0", "Desc", "Rajoles", "Quantitat", "2", "Preu", "10.5", "PercIva", "21"}))
+        Assert.Equal("{""value"":true}", linia("UpdateRecord", {"Linia", "0", "Desc", "Sanefa", "Quantitat", "1", "Preu", "5", "PercIva", "0"}))
+        Assert.Equal("{""value"":true}", linia("UpdateRecord", {"Linia", "1", "Desc", "Rajoles", "Quantitat", "3", "Preu", "10", "PercIva", "50"}))
+        Assert.Equal(HttpStatusCode.NotFound, S.Send("DeleteRecord?Linia=2").StatusCode)
+        Assert.Equal("{""value"":true}", linia("DeleteRecord", {"Linia", "2"}))
+        Assert.Equal("{""value"":false}", linia("DeleteRecord", {"Linia", "2"}))
 
         Dim f = S.Factura(id)
         Assert.Equal({1}, f.LiniesFactura.Select(Function(l) CInt(l.Linia)))
@@ -220,7 +222,7 @@ Public Class FacturaProTests
     <Fact>
     Public Sub Details_FacturarMakesMonthlyPaymentsTheLastTakingTheRounding_AnularClearsThem()
         Dim id = S.NewFactura(New Date(2024, 1, 31, 12, 0, 0), "Detall", 3, 60, 40)
-        S.Html("Details/" & id)
+        Assert.Contains("name=""__RequestVerificationToken""", S.Html("Details/" & id))
 
         Assert.Contains(">Facturada<", S.Send("Details/" & id, "boton", My.Resources.Recursos.button_facturar).Content.ReadAsStringAsync().Result)
         Dim pags = S.Factura(id).Pagaments.OrderBy(Function(p) p.Numero).ToList()
@@ -234,12 +236,32 @@ Public Class FacturaProTests
     End Sub
 
     <Fact>
+    Public Sub Details_PostForAnInvoiceNoLongerThere_NotFound()
+        Dim id = S.NewFactura(Now, "Esborrada", 1, 10)
+        Dim token = Regex.Match(S.Html("Details/" & id), "name=""__RequestVerificationToken"" type=""hidden"" value=""([^""]*)""").Groups(1).Value
+        S.Location("Delete/" & id, "id", id)
+
+        Dim fields = {New KeyValuePair(Of String, String)("__RequestVerificationToken", token), New KeyValuePair(Of String, String)("boton", My.Resources.Recursos.button_facturar)}
+        Assert.Equal(HttpStatusCode.NotFound, S.Web.PostAsync(FacturaProSite.Url & "Details/" & id, New FormUrlEncodedContent(fields)).Result.StatusCode)
+    End Sub
+
+    <Fact>
     Public Sub Details_Facturar_NoDueDatesCountsAsOnePayment()
         Dim id = S.NewFactura(Now, "Detall", 0, 70)
         S.Html("Details/" & id)
 
         S.Send("Details/" & id, "boton", My.Resources.Recursos.button_facturar)
         Assert.Equal({70.0}, S.Factura(id).Pagaments.Select(Function(p) p.Import))
+    End Sub
+
+    <Fact>
+    Public Sub General_Actualitza_AnInvoiceNotInTheTableIsAddedWithItsOwnSupplier()
+        Dim id = CLng(GestioDomain.Run(Function(a)
+                                           Dim f As New FacturaPro(999999999) With {.ProveidorId = 2, .Data = Now, .Descripcio = "Nova"}
+                                           General.Actualitza(f)
+                                           Return f.FacturaProId
+                                       End Function))
+        Assert.Equal(2L, S.Factura(id).ProveidorId)
     End Sub
 
     <Fact>
@@ -280,7 +302,9 @@ Public Class FacturaProTests
     <Fact>
     Public Sub DenegarFile_StoresTheCommentAndRejects_ToMailWhenAsked()
         Dim quiet = S.NewDocument(5, EnumEstatsDocument.Pendent), mailed = S.NewDocument(5, EnumEstatsDocument.Pendent)
-        Assert.Contains("name=""Comentario""", S.Html("DenegarFile/" & quiet.Id))
+        Dim form = S.Html("DenegarFile/" & quiet.Id)
+        Assert.Contains("name=""Comentario""", form)
+        Assert.Contains("name=""__RequestVerificationToken""", form)
 
         Assert.Equal("/FacturaPro/LlegirPendents", S.Location("DenegarFile/" & quiet.Id, "Id", quiet.Id, "Comentario", "Sense NIF", "EnviarMail", "false"))
         S.Location("DenegarFile/" & mailed.Id, "Id", mailed.Id, "Comentario", "Import erroni", "EnviarMail", "true", "EnviarMail", "false")

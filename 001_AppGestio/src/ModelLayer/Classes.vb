@@ -93,8 +93,8 @@ Namespace ModelLayer
         ''' example, lines of 10 x 3 and 5 x 2 give 40. With no lines, or a null collection, it
         ''' returns 0.
         ''' </summary>
-        <DataMember()> _
-        Public ReadOnly Property Suma As Double
+        <DataMember(), NotMapped()> _
+        Public Property Suma As Double
             Get
                 If LiniesFactura Is Nothing OrElse LiniesFactura.Count = 0 Then Return 0
 
@@ -103,10 +103,13 @@ Namespace ModelLayer
                                                      End Function)
 
             End Get
+            ' computed: the private setter is there only because the data contract serializer needs one
+            Private Set(value As Double)
+            End Set
         End Property
 
-        <DataMember()> _
-        Public ReadOnly Property IVA As Double
+        <DataMember(), NotMapped()> _
+        Public Property IVA As Double
             Get
                 If LiniesFactura Is Nothing OrElse LiniesFactura.Count = 0 Then Return 0
 
@@ -114,25 +117,29 @@ Namespace ModelLayer
                                                          Return L.IVALinia
                                                      End Function)
             End Get
+            Private Set(value As Double)
+            End Set
         End Property
 
         ''' <summary>
         ''' This is worked out from Suma, not from Import. For example, a Suma of 40 with
         ''' PercDescompte 10 gives 4.
         ''' </summary>
-        <DataMember()> _
-        Public ReadOnly Property Descompte As Double
+        <DataMember(), NotMapped()> _
+        Public Property Descompte As Double
             Get
                 Return Me.Suma * Me.PercDescompte / 100
             End Get
+            Private Set(value As Double)
+            End Set
         End Property
 
         ''' <summary>
         ''' This sums each line's own Import independently of Suma, IVA and Descompte. With no
         ''' lines, or a null collection, it returns 0.
         ''' </summary>
-        <DataMember()> _
-        Public ReadOnly Property Import As Double
+        <DataMember(), NotMapped()> _
+        Public Property Import As Double
             Get
                 If LiniesFactura Is Nothing OrElse LiniesFactura.Count = 0 Then Return 0
 
@@ -141,6 +148,8 @@ Namespace ModelLayer
                                                      End Function)
 
             End Get
+            Private Set(value As Double)
+            End Set
         End Property
 
         <DataMember()> _

@@ -61,8 +61,8 @@ Public Class FacturaCli
     Public Overridable Property LiniesFactura() As ICollection(Of FacturaCliLin)
 
 
-    <DataMember()>
-    Public ReadOnly Property Suma() As Double
+    <DataMember(), NotMapped()>
+    Public Property Suma() As Double
         Get
             If Me.LiniesFactura Is Nothing OrElse Me.LiniesFactura.Count = 0 Then
                 Return 0
@@ -72,10 +72,13 @@ Public Class FacturaCli
                 Return Me.LiniesFactura.Sum(Function(L) L.Preu * L.Quantitat)
             End If
         End Get
+        ' computed: the private setter is there only because the data contract serializer needs one
+        Private Set(value As Double)
+        End Set
     End Property
 
-    <DataMember()>
-    Public ReadOnly Property IVA() As Double
+    <DataMember(), NotMapped()>
+    Public Property IVA() As Double
         Get
             If Me.LiniesFactura Is Nothing OrElse Me.LiniesFactura.Count = 0 Then
                 Return 0
@@ -83,19 +86,23 @@ Public Class FacturaCli
                 Return Me.LiniesFactura.Sum(Function(L) L.IVALinia)
             End If
         End Get
+        Private Set(value As Double)
+        End Set
     End Property
 
 
-    <DataMember()>
-    Public ReadOnly Property Descompte() As Double
+    <DataMember(), NotMapped()>
+    Public Property Descompte() As Double
         Get
             ' For example, 2050 with PercDescompte 10 gives 205.
             Return Me.Suma * Me.PercDescompte / 100
         End Get
+        Private Set(value As Double)
+        End Set
     End Property
 
-    <DataMember()>
-    Public ReadOnly Property Import() As Double
+    <DataMember(), NotMapped()>
+    Public Property Import() As Double
         Get
             ' An empty collection also sums to 0, so only Nothing needs the guard.
             If Me.LiniesFactura Is Nothing Then
@@ -103,6 +110,8 @@ Public Class FacturaCli
             End If
             Return Me.LiniesFactura.Sum(Function(L) L.Import)
         End Get
+        Private Set(value As Double)
+        End Set
     End Property
 
     <DataMember()>

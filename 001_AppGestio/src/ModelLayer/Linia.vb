@@ -22,31 +22,37 @@ Public MustInherit Class Linia
     Public Overridable Property Article As Article
 
     ''' <summary>
-    ''' Having no setter, this gets no Entity Framework column and is recomputed on each read.
+    ''' NotMapped, this gets no Entity Framework column and is recomputed on each read.
     ''' </summary>
-    <DataMember()> _
-    Public ReadOnly Property Base As Double
+    <DataMember(), ComponentModel.DataAnnotations.Schema.NotMapped()> _
+    Public Property Base As Double
         Get
             ' PercDescompte is out of 100. Preu 10, Quantitat 3 and PercDescompte 20 give 0.8 * 10
             ' * 3 = 24.
             Return ((100 - Me.PercDescompte) / 100) * Me.Preu * CDbl(Me.Quantitat)
         End Get
+        ' computed: the private setter is there only because the data contract serializer needs one
+        Private Set(value As Double)
+        End Set
     End Property
 
-    <DataMember()> _
-    Public ReadOnly Property IVALinia As Double
+    <DataMember(), ComponentModel.DataAnnotations.Schema.NotMapped()> _
+    Public Property IVALinia As Double
         Get
-            ' PercIVA is multiplied as stored, not divided by 100. Base 24 with PercIVA 0.21 gives
-            ' 5.04.
-            Return Me.Base * Me.PercIVA
+            ' PercIVA is out of 100, as PercDescompte. Base 24 with PercIVA 21 gives 5.04.
+            Return Me.Base * Me.PercIVA / 100
         End Get
+        Private Set(value As Double)
+        End Set
     End Property
 
-    <DataMember()> _
-    Public ReadOnly Property Import As Double
+    <DataMember(), ComponentModel.DataAnnotations.Schema.NotMapped()> _
+    Public Property Import As Double
         Get
             Return Me.Base + Me.IVALinia
         End Get
+        Private Set(value As Double)
+        End Set
     End Property
 
     ''' <summary>

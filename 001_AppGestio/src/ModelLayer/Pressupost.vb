@@ -49,8 +49,8 @@ Public Class Pressupost
     Public Overridable Property LiniesPressupost() As ICollection(Of PressupostLin)
 
 
-    <DataMember()>
-    Public ReadOnly Property Suma() As Double
+    <DataMember(), NotMapped()>
+    Public Property Suma() As Double
         Get
             If Me.LiniesPressupost Is Nothing OrElse Me.LiniesPressupost.Count = 0 Then
                 Return 0
@@ -59,10 +59,13 @@ Public Class Pressupost
                 Return Me.LiniesPressupost.Sum(Function(L) L.Preu * L.Quantitat)
             End If
         End Get
+        ' computed: the private setter is there only because the data contract serializer needs one
+        Private Set(value As Double)
+        End Set
     End Property
 
-    <DataMember()>
-    Public ReadOnly Property IVA() As Double
+    <DataMember(), NotMapped()>
+    Public Property IVA() As Double
         Get
             If Me.LiniesPressupost Is Nothing OrElse Me.LiniesPressupost.Count = 0 Then
                 Return 0
@@ -70,19 +73,23 @@ Public Class Pressupost
                 Return Me.LiniesPressupost.Sum(Function(L) L.IVALinia)
             End If
         End Get
+        Private Set(value As Double)
+        End Set
     End Property
 
-    <DataMember()>
-    Public ReadOnly Property Descompte() As Double
+    <DataMember(), NotMapped()>
+    Public Property Descompte() As Double
         Get
             ' For sample quote 1, 2050 × 10 / 100 = 205. For sample quote 2, 2050 × 25 / 100 =
             ' 512.5.
             Return Me.Suma * Me.PercDescompte / 100
         End Get
+        Private Set(value As Double)
+        End Set
     End Property
 
-    <DataMember()>
-    Public ReadOnly Property Import() As Double
+    <DataMember(), NotMapped()>
+    Public Property Import() As Double
         Get
             ' Any exception while summing, including a Nothing collection, returns 0 instead of
             ' reaching the caller.
@@ -92,6 +99,8 @@ Public Class Pressupost
                 Return 0
             End Try
         End Get
+        Private Set(value As Double)
+        End Set
     End Property
 
     <DataMember()>

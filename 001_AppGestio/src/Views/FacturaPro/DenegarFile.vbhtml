@@ -6,6 +6,7 @@ End Code
 <h2>@My.Resources.Recursos.file_denegar</h2>
 
 @Using Html.BeginForm()
+    @Html.AntiForgeryToken()
     @Html.HiddenFor(Function(m) m.Id)
     @<p>@My.Resources.Recursos.label_obs<br />@Html.TextAreaFor(Function(m) m.Comentario)</p>
     @<p>@Html.CheckBoxFor(Function(m) m.EnviarMail) @My.Resources.Recursos.camps_Email</p>

@@ -58,6 +58,7 @@ End If
 </table>
 
 @Using Html.BeginForm("Details", "FacturaPro", New With {.id = Model.FacturaProId}, FormMethod.Post)
+    @Html.AntiForgeryToken()
     @<p>
         <input type="submit" name="boton" value="@My.Resources.Recursos.button_facturar" />
         <input type="submit" name="boton" value="@My.Resources.Recursos.button_anular" />

@@ -54,7 +54,7 @@ Next
         <td><input class="desc" /></td>
         <td><input class="quant" value="1" /></td>
         <td><input class="preu" value="0" /></td>
-        <td><input class="iva" value="0.21" /></td>
+        <td><input class="iva" value="21" /></td>
         <td></td>
         <td><button type="button" onclick="desar(0)">@My.Resources.Recursos.button_addLinea</button></td>
     </tr>
@@ -74,11 +74,16 @@ Next
     function resposta(r) {
         if (r.value) { location.reload(); } else { alert(@Html.Raw(HttpUtility.JavaScriptStringEncode(My.Resources.Recursos.err_desconocido, True))); }
     }
+    // the lines go by POST with the form's anti-forgery token
+    function enviar(accio, dades) {
+        dades.__RequestVerificationToken = $('input[name="__RequestVerificationToken"]').val();
+        $.post(accio, dades, resposta, 'json');
+    }
     function desar(linia) {
         var fila = $('#lin' + linia);
-        $.getJSON('@Url.Action("UpdateRecord")', { Linia: linia, Desc: fila.find('.desc').val(), Quantitat: fila.find('.quant').val(), Preu: fila.find('.preu').val(), PercIva: fila.find('.iva').val() }, resposta);
+        enviar('@Url.Action("UpdateRecord")', { Linia: linia, Desc: fila.find('.desc').val(), Quantitat: fila.find('.quant').val(), Preu: fila.find('.preu').val(), PercIva: fila.find('.iva').val() });
     }
     function eliminar(linia) {
-        $.getJSON('@Url.Action("DeleteRecord")', { Linia: linia }, resposta);
+        enviar('@Url.Action("DeleteRecord")', { Linia: linia });
     }
 </script>
