@@ -143,11 +143,13 @@ Public Class AppGestioTests
     End Sub
 
     <Fact>
-    Public Sub General_IsAdmin_GoesByTheStoredRoleNotTheDisplayName()
+    Public Sub General_IsAdmin_GoesByTheStoredRoleNotTheDisplayName_EliminarUsuariRemovesTheUser()
         Dim name = Site.NewUser("pw1234")
         Try
             Site.Sql("UPDATE USUARIS SET Nom = 'admin' WHERE NomUsuari = @p0", name)
             Assert.False(CBool(GestioDomain.Run(Function(a) AppGestio.General.IsAdmin(CStr(a(0))), name)))
+            GestioDomain.Run(Function(a) AppGestio.General.EliminarUsuari(CInt(a(0))), Site.Sql("SELECT UsuariId FROM USUARIS WHERE NomUsuari = @p0", name))
+            Assert.Equal(0L, CLng(Site.Sql("SELECT COUNT(*) FROM USUARIS WHERE NomUsuari = @p0", name)))
         Finally
             Site.Sql("DELETE FROM USUARIS WHERE NomUsuari = @p0", name)
         End Try
