@@ -30,9 +30,7 @@ Public NotInheritable Class CompressionUtilites
     ''' <returns>A decompressed string of data</returns>
     Public Shared Function ZipDeCompress(data As String) As String
         Dim bytData() As Byte = System.Convert.FromBase64String(data)
-        Using zip As GZipStream = New GZipStream(New MemoryStream(bytData), CompressionMode.Decompress, False)
-            Return Encoding.Unicode.GetString(ReadAllBytes(zip))
-        End Using
+        Return Encoding.Unicode.GetString(ZipDeCompress(bytData))
     End Function
 
     ''' <summary>
@@ -189,8 +187,6 @@ Public NotInheritable Class CompressionUtilites
 
         Dim buffer() As Byte = New Byte(size - 1) {}
 
-        Dim fill As Int32 = 0
-
         Dim total As Int32 = 0
 
         Do
@@ -205,12 +201,11 @@ Public NotInheritable Class CompressionUtilites
 
             End If
 
-            read = zip.Read(buffer, fill, size)
+            ' Each read goes on where the bytes read so far end.
+            read = zip.Read(buffer, total, size)
 
             ' Example: a 250 byte stream reads 100, 100, 50 and 0 bytes. The buffer grows from 100 to
             ' 200 to 400, and 250 bytes are returned.
-            fill = fill + read
-
             total = total + read
         Loop While read > 0
 
