@@ -157,13 +157,12 @@ Public Class FacturaCliTests
 
     <Fact>
     Public Sub General_PressupostAddLinea_SavesANewQuoteForItsClientThenAddsTheLine()
-        Dim saved = GestioDomain.Run(Function(a)
-                                         Dim p As New Pressupost(-1) With {.ClientId = 2, .Data = Now, .Descripcio = "FacturaCliTests nou", .Usuari = 1, .NumVenciments = 1}
-                                         Dim ok = General.PressupostAddLinea(p)
-                                         Return String.Join("|", ok, p.PressupostId > 0, General.GetPressupostById(p.PressupostId).ClientId)
-                                     End Function)
-        Assert.Equal("True|True|2", saved)
-        Assert.Equal(1L, CLng(Site.Sql("SELECT COUNT(*) FROM PRESSUPOSTOS_LIN l JOIN PRESSUPOSTOS p USING (PressupostId) WHERE p.Descripcio = 'FacturaCliTests nou' AND p.PressupostId = (SELECT MAX(PressupostId) FROM PRESSUPOSTOS)")))
+        Dim id = CLng(GestioDomain.Run(Function(a)
+                                           Dim p As New Pressupost(-1) With {.ClientId = 2, .Data = Now, .Descripcio = "FacturaCliTests nou", .Usuari = 1, .NumVenciments = 1}
+                                           Return If(General.PressupostAddLinea(p), p.PressupostId, 0L)
+                                       End Function))
+        Assert.True(id > 0)
+        Assert.Equal("2|1", Site.Sql("SELECT CONCAT(ClientId, '|', (SELECT COUNT(*) FROM PRESSUPOSTOS_LIN WHERE PressupostId = @p0)) FROM PRESSUPOSTOS WHERE PressupostId = @p0", id))
     End Sub
 
     <Fact>

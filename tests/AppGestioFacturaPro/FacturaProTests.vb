@@ -238,11 +238,11 @@ Public Class FacturaProTests
     <Fact>
     Public Sub Details_PostForAnInvoiceNoLongerThere_NotFound()
         Dim id = S.NewFactura(Now, "Esborrada", 1, 10)
-        Dim token = Regex.Match(S.Html("Details/" & id), "name=""__RequestVerificationToken"" type=""hidden"" value=""([^""]*)""").Groups(1).Value
+        S.Html("Details/" & id)
         S.Location("Delete/" & id, "id", id)
 
-        Dim fields = {New KeyValuePair(Of String, String)("__RequestVerificationToken", token), New KeyValuePair(Of String, String)("boton", My.Resources.Recursos.button_facturar)}
-        Assert.Equal(HttpStatusCode.NotFound, S.Web.PostAsync(FacturaProSite.Url & "Details/" & id, New FormUrlEncodedContent(fields)).Result.StatusCode)
+        ' the token from another form of the site (the invoice's own page is gone; DenegarFile leaves the session as it is)
+        Assert.Equal(HttpStatusCode.NotFound, PostForm(S.Web, "DenegarFile/" & id, "Details/" & id, "boton", My.Resources.Recursos.button_facturar).StatusCode)
     End Sub
 
     <Fact>
