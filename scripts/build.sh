@@ -7,7 +7,7 @@ for proj in \
   003_ReminderSVR/src/ReminderSVR.vbproj \
   002_ReminderSVRConfig/src/ReminderSVRConfig.vbproj \
   007_AppExterns/src/AppExterns.vbproj \
-  001_AppGestio/src/AppGestio.vbproj \
+  AppGestio/src/AppGestio.vbproj \
   004_Reformes/src/Reformes.vbproj \
   tests/Tests.vbproj
 do

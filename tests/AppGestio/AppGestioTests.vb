@@ -17,7 +17,7 @@ Public Class AppGestioSite
     Public Sub New()
         Run("bash stubs/mariadb.sh start")
         Start()
-        CnnStr = XDocument.Load(Path.Combine(Root, "001_AppGestio/src/web.config")).Descendants("add").
+        CnnStr = XDocument.Load(Path.Combine(Root, "AppGestio/src/web.config")).Descendants("add").
             First(Function(a) a.@name = "BaseDadesCnn").@connectionString
     End Sub
 
@@ -27,7 +27,7 @@ Public Class AppGestioSite
             If Not HeldByAnother() Then Exit For
             Threading.Thread.Sleep(2000)
         Next
-        Run("bash scripts/site.sh start appgestio-tests 001_AppGestio/src 8203")
+        Run("bash scripts/site.sh start appgestio-tests AppGestio/src 8203")
     End Sub
 
     Public Sub [Stop]()
@@ -37,7 +37,7 @@ Public Class AppGestioSite
     Private Function HeldByAnother() As Boolean
         Const dir As String = "/tmp/sites/appgestio-tests/"
         Return File.Exists(dir & "nginx.pid") AndAlso File.Exists(dir & "site") AndAlso
-            Not File.ReadAllText(dir & "site").StartsWith(Path.Combine(Root, "001_AppGestio/src") & " ")
+            Not File.ReadAllText(dir & "site").StartsWith(Path.Combine(Root, "AppGestio/src") & " ")
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

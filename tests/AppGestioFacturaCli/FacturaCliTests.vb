@@ -14,14 +14,14 @@ Imports Xunit
 Public Class FacturaCliSite
     Implements IDisposable
 
-    Public ReadOnly CnnStr As String = XDocument.Load(Path.Combine(Root, "001_AppGestio/src/web.config")).
+    Public ReadOnly CnnStr As String = XDocument.Load(Path.Combine(Root, "AppGestio/src/web.config")).
         Descendants("add").First(Function(a) a.@name = "BaseDadesCnn").@connectionString
     Public ReadOnly Browser As HttpClient = TestHelpers.Browser("http://127.0.0.1:8502")
     Private ReadOnly User As String = "fc" & Guid.NewGuid().ToString("N").Substring(0, 12)
 
     Public Sub New()
         Run("bash stubs/mariadb.sh start")
-        Run("bash scripts/site.sh start facturacli-test 001_AppGestio/src 8502")
+        Run("bash scripts/site.sh start facturacli-test AppGestio/src 8502")
         Sql("INSERT INTO USUARIS (NomUsuari, Nom, Contrassenya, Tipus, Estat) VALUES (@p0, @p0, 'pw1234', 0, 0)", User)
         Post("/Account/Login", "/Account/Login", "UserName", User, "Password", "pw1234")
     End Sub

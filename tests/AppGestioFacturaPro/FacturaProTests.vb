@@ -86,7 +86,7 @@ Public Class FacturaProSite
     Public ReadOnly Model As SiteModel
 
     Public Sub New()
-        Run("bash stubs/mariadb.sh start && bash scripts/site.sh start facturapro 001_AppGestio/src 8601")
+        Run("bash stubs/mariadb.sh start && bash scripts/site.sh start facturapro AppGestio/src 8601")
         Model = GestioDomain.Worker(Of SiteModel)()
     End Sub
 

@@ -17,8 +17,8 @@ Public Class PagamentsSite
     Private ReadOnly CnnStr As String
 
     Public Sub New()
-        Run("bash stubs/mariadb.sh start && bash scripts/site.sh start pagaments-test 001_AppGestio/src 8702")
-        CnnStr = XDocument.Load(Path.Combine(Root, "001_AppGestio/src/web.config")).Descendants("add").First(Function(a) a.@name = "BaseDadesCnn").@connectionString
+        Run("bash stubs/mariadb.sh start && bash scripts/site.sh start pagaments-test AppGestio/src 8702")
+        CnnStr = XDocument.Load(Path.Combine(Root, "AppGestio/src/web.config")).Descendants("add").First(Function(a) a.@name = "BaseDadesCnn").@connectionString
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

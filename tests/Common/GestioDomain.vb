@@ -4,7 +4,7 @@ Imports AppGestio.DataLayer
 
 ''' <summary>
 ''' The one AppDomain of the test process in which the tests' AppGestio work runs (General, the EF model): it reads the
-''' site's 001_AppGestio/src/web.config (connection string, EF's codeConfigurationType). EF keeps one DbConfiguration a
+''' site's AppGestio/src/web.config (connection string, EF's codeConfigurationType). EF keeps one DbConfiguration a
 ''' domain, and other tests use EF in the main domain with its default one. Made on first use, kept until the process ends.
 ''' </summary>
 Public Class GestioDomain
@@ -19,7 +19,7 @@ Public Class GestioDomain
 
     Private Shared Function Open() As AppDomain
         Dim made = AppDomain.CreateDomain("AppGestio", Nothing, New AppDomainSetup With {
-            .ApplicationBase = Path.GetDirectoryName(GetType(GestioDomain).Assembly.Location), .ConfigurationFile = Path.Combine(Root, "001_AppGestio/src/web.config")})
+            .ApplicationBase = Path.GetDirectoryName(GetType(GestioDomain).Assembly.Location), .ConfigurationFile = Path.Combine(Root, "AppGestio/src/web.config")})
         made.CreateInstance(GetType(GestioDomain).Assembly.FullName, GetType(GestioDomain).FullName) ' its initializer before any context starts there
         Return made
     End Function

@@ -16,7 +16,7 @@ Public Class ReformesFixture
 
     Public Sub New()
         Run("bash stubs/mariadb.sh start")
-        Run("bash scripts/site.sh start reformes-appgestio 001_AppGestio/src 8303")
+        Run("bash scripts/site.sh start reformes-appgestio AppGestio/src 8303")
         Run("bash scripts/site.sh stop reformes-appgestio")
         Run("bash scripts/site.sh start reformes 004_Reformes/src 8302")
         Dim binding As New BasicHttpBinding() With {.MaxReceivedMessageSize = Integer.MaxValue}

@@ -15,7 +15,7 @@ Public Class ReminderRunFixture
 
     Public Sub New()
         Run("bash stubs/mariadb.sh start")
-        Run("bash scripts/site.sh start reminderrun-appgestio 001_AppGestio/src 8402")
+        Run("bash scripts/site.sh start reminderrun-appgestio AppGestio/src 8402")
         Run("bash scripts/site.sh stop reminderrun-appgestio")
         Run("bash scripts/site.sh start reminderrun 004_Reformes/src 8401")
         CnnStr = XDocument.Load(Path.Combine(Root, "004_Reformes/src/web.config")).Descendants("setting").First(Function(s) s.@name = "cnn_str").<value>.Value
