@@ -5,7 +5,7 @@ cd "$(dirname "$0")/.."
 for proj in \
   006_MyResources/src/App.vbproj \
   003_ReminderSVR/src/ReminderSVR.vbproj \
-  002_ReminderSVRConfig/src/ReminderSVRConfig.vbproj \
+  ReminderSVRConfig/src/ReminderSVRConfig.vbproj \
   007_AppExterns/src/AppExterns.vbproj \
   AppGestio/src/AppGestio.vbproj \
   004_Reformes/src/Reformes.vbproj \
