@@ -4,7 +4,7 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 for proj in \
   006_MyResources/src/App.vbproj \
-  003_ReminderSVR/src/ReminderSVR.vbproj \
+  ReminderSVR/src/ReminderSVR.vbproj \
   ReminderSVRConfig/src/ReminderSVRConfig.vbproj \
   007_AppExterns/src/AppExterns.vbproj \
   AppGestio/src/AppGestio.vbproj \
