@@ -8,7 +8,7 @@ for proj in \
   ReminderSVRConfig/src/ReminderSVRConfig.vbproj \
   007_AppExterns/src/AppExterns.vbproj \
   AppGestio/src/AppGestio.vbproj \
-  004_Reformes/src/Reformes.vbproj \
+  Reformes/src/Reformes.vbproj \
   tests/Tests.vbproj
 do
   dotnet build "$proj" -nologo -v q -clp:ErrorsOnly

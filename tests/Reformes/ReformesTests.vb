@@ -18,11 +18,11 @@ Public Class ReformesFixture
         Run("bash stubs/mariadb.sh start")
         Run("bash scripts/site.sh start reformes-appgestio AppGestio/src 8303")
         Run("bash scripts/site.sh stop reformes-appgestio")
-        Run("bash scripts/site.sh start reformes 004_Reformes/src 8302")
+        Run("bash scripts/site.sh start reformes Reformes/src 8302")
         Dim binding As New BasicHttpBinding() With {.MaxReceivedMessageSize = Integer.MaxValue}
         Client = New ReformesServiceClient(binding, New EndpointAddress("http://127.0.0.1:8302/Service.svc"))
         ' the service's own connection string (web.config), so the tests look at the same database
-        CnnStr = XDocument.Load(Path.Combine(Root, "004_Reformes/src/web.config")).Descendants("setting").
+        CnnStr = XDocument.Load(Path.Combine(Root, "Reformes/src/web.config")).Descendants("setting").
             First(Function(s) s.@name = "cnn_str").<value>.Value
     End Sub
 

@@ -17,8 +17,8 @@ Public Class ReminderRunFixture
         Run("bash stubs/mariadb.sh start")
         Run("bash scripts/site.sh start reminderrun-appgestio AppGestio/src 8402")
         Run("bash scripts/site.sh stop reminderrun-appgestio")
-        Run("bash scripts/site.sh start reminderrun 004_Reformes/src 8401")
-        CnnStr = XDocument.Load(Path.Combine(Root, "004_Reformes/src/web.config")).Descendants("setting").First(Function(s) s.@name = "cnn_str").<value>.Value
+        Run("bash scripts/site.sh start reminderrun Reformes/src 8401")
+        CnnStr = XDocument.Load(Path.Combine(Root, "Reformes/src/web.config")).Descendants("setting").First(Function(s) s.@name = "cnn_str").<value>.Value
         Run("rm -rf " & Dir & " && mkdir -p " & Path.GetDirectoryName(Dir) & " && cp -r ReminderSVR/src/bin/Debug " & Dir & " && sed -i s#127.0.0.1:8301/#127.0.0.1:8401/# " & Dir & "/ReminderSVR.exe.config")
         sinkProc = Process.Start(New ProcessStartInfo("bash", "-c ""exec python3 -u -m smtpd -n -c DebuggingServer 127.0.0.1:2611 > " & Sink & " 2>&1""") With {.UseShellExecute = False})
     End Sub
