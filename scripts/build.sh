@@ -3,7 +3,7 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 for proj in \
-  006_MyResources/src/App.vbproj \
+  MyResources/src/App.vbproj \
   ReminderSVR/src/ReminderSVR.vbproj \
   ReminderSVRConfig/src/ReminderSVRConfig.vbproj \
   007_AppExterns/src/AppExterns.vbproj \
