@@ -6,7 +6,7 @@ for proj in \
   MyResources/src/App.vbproj \
   ReminderSVR/src/ReminderSVR.vbproj \
   ReminderSVRConfig/src/ReminderSVRConfig.vbproj \
-  007_AppExterns/src/AppExterns.vbproj \
+  AppExterns/src/AppExterns.vbproj \
   AppGestio/src/AppGestio.vbproj \
   Reformes/src/Reformes.vbproj \
   tests/Tests.vbproj

@@ -14,7 +14,7 @@ Public Class AppExternsSite
     Public Const Log = "/tmp/sites/appexterns-test/fastcgi.log"
 
     Public Sub New()
-        Run("d=/tmp/appexterns/site; rm -rf $d && mkdir -p $d && ln -s ""$PWD""/007_AppExterns/src/* $d/ && " &
+        Run("d=/tmp/appexterns/site; rm -rf $d && mkdir -p $d && ln -s ""$PWD""/AppExterns/src/* $d/ && " &
             "cp tests/AppExterns/AspUtilites.aspx $d/ && bash scripts/site.sh start appexterns-test $d 8102")
     End Sub
 
