@@ -92,7 +92,6 @@ Public Class Form1
     End Function
 
     Private Sub InstalarServicio(Optional Desinstalar As Boolean = False, Optional bOmitirMsg As Boolean = False) 'Desinstalar: en caso que sea true, lo desinstala  bOmitirMsg: para cuando se desinstala en cascada
-        Dim strParams(0) As String
         Dim pathFileService As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "ReminderSVR.exe")
 
         If Not IO.File.Exists(pathFileService) Then
