@@ -211,7 +211,7 @@ Public Class Form1
             MessageBox.Show("Mensaje enviado correctamente", "Envio de correo electrónico", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Catch ex As Exception
-            MessageBox.Show(String.Format("Error al enviar el correo electrónico." & vbCrLf & vbCrLf & "{0}", ex.Message.ToString), "Envio de correo electrónico", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(String.Format("Error al enviar el correo electrónico." & vbCrLf & vbCrLf & "{0}", ex.Message), "Envio de correo electrónico", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
 
         ' The catch block handles every exception, so the cursor is always restored.
