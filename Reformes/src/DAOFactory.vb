@@ -256,19 +256,19 @@ Friend NotInheritable Class DAOFactory
 
         Try
             'emplenem la llista de paràmetres
-            For Each oConfiguracio As RespostaAvis In oLista
+            For Each oResposta As RespostaAvis In oLista
                 Try
                     Dim oCmd As SqlCommand = GetCommand()
-                    If oConfiguracio.TipusAvis = EnumTipusAvis.Client Then
+                    If oResposta.TipusAvis = EnumTipusAvis.Client Then
                         oCmd.CommandText = String.Format("UPDATE COBRAMENTS SET UltimaReclamacio=GETDATE(), Enviat={0}, Missatge=@missatge WHERE Id=@id",
-                                                  If(CBool(oConfiguracio.Enviat), "1", "0"))
+                                                  If(CBool(oResposta.Enviat), "1", "0"))
                     Else
                         oCmd.CommandText = String.Format("UPDATE PAGAMENTS SET UltimaReclamacio=GETDATE(), Enviat={0}, Missatge=@missatge WHERE Id=@id",
-                                                    If(CBool(oConfiguracio.Enviat), "1", "0"))
+                                                    If(CBool(oResposta.Enviat), "1", "0"))
 
                     End If
-                    oCmd.Parameters.AddWithValue("@missatge", If(oConfiguracio.Missatge, ""))
-                    oCmd.Parameters.AddWithValue("@id", oConfiguracio.idTransaccio)
+                    oCmd.Parameters.AddWithValue("@missatge", If(oResposta.Missatge, ""))
+                    oCmd.Parameters.AddWithValue("@id", oResposta.idTransaccio)
                     oCmd.ExecuteNonQuery()
                 Catch ex As Exception
                     bRet = False
