@@ -80,7 +80,7 @@ Friend NotInheritable Class DAOFactory
             oCmd.Parameters.Add("@import", SqlDbType.Float)
             oCmd.Parameters.Item("@import").Value = import
             oCmd.Parameters.Add("@estat", SqlDbType.Int)
-            oCmd.Parameters.Item("@estat").Value = 0
+            oCmd.Parameters.Item("@estat").Value = EnumEstatsDocument.Pendent
             oCmd.CommandText = sSQL
 
             ' comprovem el resultat
