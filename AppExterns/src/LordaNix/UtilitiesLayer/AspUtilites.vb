@@ -18,14 +18,14 @@ Public NotInheritable Class AspUtilites
         Dim result As String = String.Empty
 
         ' Return variable
-        Dim appPath As HttpContext = HttpContext.Current
+        Dim context As HttpContext = HttpContext.Current
         ' Get a reference to the Current Request's Context
-        If Not appPath Is Nothing Then
+        If Not context Is Nothing Then
             ' Url (include folders) not including the Query String
-            result = String.Format("{0}://{1}{2}{3}", appPath.Request.Url.Scheme,
-                appPath.Request.Url.Host,
-                If(appPath.Request.Url.Port = 80, String.Empty, ":" & appPath.Request.Url.Port),
-                appPath.Request.ApplicationPath)
+            result = String.Format("{0}://{1}{2}{3}", context.Request.Url.Scheme,
+                context.Request.Url.Host,
+                If(context.Request.Url.Port = 80, String.Empty, ":" & context.Request.Url.Port),
+                context.Request.ApplicationPath)
         End If
 
         ' ApplicationPath is "/" for a root app, so a slash is added only when it is missing,

@@ -20,7 +20,7 @@ Public Class JSONUtilities
         ' type.
         Dim obj = Activator.CreateInstance(Of T)()
         Dim stream = New MemoryStream(Encoding.Unicode.GetBytes(json))
-        Dim serializador = New DataContractJsonSerializer(obj.[GetType]())
+        Dim serializador = New DataContractJsonSerializer(obj.GetType())
         obj = CType(serializador.ReadObject(stream), T)
         stream.Close()
         stream.Dispose()
