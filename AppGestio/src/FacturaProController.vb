@@ -316,10 +316,10 @@ Public Class FacturaProController
     '-----------------------------------------------------------------------------------------
     Function AcceptarFile(ByVal id As Long) As ActionResult
 
-        Dim [OF] As FacturaPro = General.AcceptarFile(id)
+        Dim factura As FacturaPro = General.AcceptarFile(id)
 
-        If Not [OF] Is Nothing Then
-            Return RedirectToAction("Edit", "FacturaPro", New With {.Id = [OF].FacturaProId})
+        If Not factura Is Nothing Then
+            Return RedirectToAction("Edit", "FacturaPro", New With {.Id = factura.FacturaProId})
         End If
 
         Return RedirectToAction("LlegirPendents")

@@ -40,9 +40,9 @@ Public Class HomeController
 
     Function ChangeCulture(lang As String) As ActionResult
 
-        Dim CulOld = New HttpCookie("lang", lang)
+        Dim cookieLang = New HttpCookie("lang", lang)
 
-        Response.AppendCookie(CulOld)
+        Response.AppendCookie(cookieLang)
 
         ''Route values with the new culture
         Dim routeVal = New RouteValueDictionary()
