@@ -290,7 +290,7 @@ Public Class FacturaProController
     '-----------------------------------------------------------------------------------------
     Public Function LlegirPendents() As ActionResult
         Using db As New ServiceWCFContext
-            Return View((From d In db.DOCUMENTS Where d.Estat = 0).ToList())
+            Return View((From d In db.DOCUMENTS Where d.Estat = EnumEstatsDocument.Pendent).ToList())
         End Using
 
     End Function

@@ -114,7 +114,7 @@ Public Class General
     End Function
     Public Shared Function ExistsAdmin() As Boolean
         If ctx.USUARIS.Count = 0 Then Return False
-        Return (ctx.USUARIS.Where(Function(u) u.Tipus = 1).Count > 0)
+        Return (ctx.USUARIS.Where(Function(u) u.Tipus = EnumTipusUsuari.Administrador).Count > 0)
     End Function
 #End Region
 
@@ -992,8 +992,8 @@ Public Class General
 
     Public Shared Function GetTipusUsuari() As List(Of KeyValuePair(Of Int32, String))
         Dim l As New List(Of KeyValuePair(Of Int32, String))
-        l.Add(New KeyValuePair(Of Int32, String)(0, "Common"))
-        l.Add(New KeyValuePair(Of Int32, String)(1, "Admin"))
+        l.Add(New KeyValuePair(Of Int32, String)(EnumTipusUsuari.UsuariComu, "Common"))
+        l.Add(New KeyValuePair(Of Int32, String)(EnumTipusUsuari.Administrador, "Admin"))
         Return l
     End Function
 
