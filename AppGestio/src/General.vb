@@ -69,16 +69,12 @@ Public Class General
     End Function
     Public Shared Function Actualitza(usuari As Usuari) As Boolean
         If (usuari.UsuariId < 0) Then
-            Dim newUsuari As Usuari
-            newUsuari = usuari
-            ctx.USUARIS.Add(newUsuari)
+            ctx.USUARIS.Add(usuari)
         Else
             Dim curUsuari As Usuari
             curUsuari = ctx.USUARIS.FirstOrDefault(Function(x) x.UsuariId = usuari.UsuariId)
             If (curUsuari Is Nothing) Then
-                Dim newUsuari As Usuari
-                newUsuari = usuari
-                ctx.USUARIS.Add(newUsuari)
+                ctx.USUARIS.Add(usuari)
             Else
                 curUsuari.FromObject(usuari)
             End If
@@ -501,16 +497,12 @@ Public Class General
 
     Public Shared Function Actualitza(cobrament As Cobrament) As Boolean
         If (cobrament.Id < 0) Then
-            Dim newCobrament As Cobrament
-            newCobrament = cobrament
-            ctx.COBRAMENTS.Add(newCobrament)
+            ctx.COBRAMENTS.Add(cobrament)
         Else
             Dim curCobrament As Cobrament
             curCobrament = ctx.COBRAMENTS.FirstOrDefault(Function(x) x.Id = cobrament.Id)
             If (curCobrament Is Nothing) Then
-                Dim newCobrament As Cobrament
-                newCobrament = cobrament
-                ctx.COBRAMENTS.Add(newCobrament)
+                ctx.COBRAMENTS.Add(cobrament)
             Else
                 curCobrament.FromObject(cobrament)
             End If
@@ -870,16 +862,12 @@ Public Class General
     End Function
     Public Shared Function Actualitza(pagament As Pagament) As Boolean
         If (pagament.Id < 0) Then
-            Dim newPagament As Pagament
-            newPagament = pagament
-            ctx.PAGAMENTS.Add(newPagament)
+            ctx.PAGAMENTS.Add(pagament)
         Else
             Dim curPagament As Pagament
             curPagament = ctx.PAGAMENTS.FirstOrDefault(Function(x) x.Id = pagament.Id)
             If (curPagament Is Nothing) Then
-                Dim newPagament As Pagament
-                newPagament = pagament
-                ctx.PAGAMENTS.Add(newPagament)
+                ctx.PAGAMENTS.Add(pagament)
             Else
                 curPagament.FromObject(pagament)
             End If
