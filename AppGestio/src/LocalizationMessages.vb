@@ -21,7 +21,7 @@ Public Class LocalizationMessages
                 Return Recursos.err_InvalidAnswer
             Case EnumMessageTypes.err_InvalidQuestion
                 Return Recursos.err_InvalidQuestion
-            Case EnumMessageTypes.err_InvalidUsername
+            Case EnumMessageTypes.err_InvalidUserName
                 Return Recursos.err_InvalidUserName
             Case EnumMessageTypes.err_ProviderError
                 Return Recursos.err_ProviderError

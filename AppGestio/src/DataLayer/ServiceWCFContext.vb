@@ -21,7 +21,7 @@ Public Class ServiceWCFContext
         MyBase.New("BaseDadesCnn")
     End Sub
 
-    Protected Overrides Sub OnModelCreating(ByVal modelBuilder As DbModelBUilder)
+    Protected Overrides Sub OnModelCreating(ByVal modelBuilder As DbModelBuilder)
         ' Tables take the class names unpluralised, so Client maps to a table named Client, not
         ' Clients.
         modelBuilder.Conventions.Remove(Of System.Data.Entity.ModelConfiguration.Conventions.PluralizingTableNameConvention)()

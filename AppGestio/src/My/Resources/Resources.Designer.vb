@@ -9,7 +9,7 @@ Friend Module Resources
     Private resourceCulture As Global.System.Globalization.CultureInfo
 
     '<summary>
-    '  ' ' ' Returns the cached ResourceManager instance used by this class.
+    '  Returns the cached ResourceManager instance used by this class.
     '</summary>
     <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
     Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
@@ -23,8 +23,8 @@ Friend Module Resources
     End Property
 
     '<summary>
-    '  ' ' ' Overrides the current thread's CurrentUICulture property for all
-    '  ' ' ' resource lookups using this strongly typed resource class.
+    '  Overrides the current thread's CurrentUICulture property for all
+    '  resource lookups using this strongly typed resource class.
     '</summary>
     <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
     Friend Property Culture() As Global.System.Globalization.CultureInfo
