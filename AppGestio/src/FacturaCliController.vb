@@ -50,22 +50,19 @@ Public Class FacturaCliController
 
         If boton.Equals(Recursos.button_anular) Then
 
-            Dim facAnular As FacturaCli = General.AnularFacturaClient(id)
-            Return View(facAnular)
+            Return View(General.AnularFacturaClient(id))
 
         End If
 
         If boton.Equals(Recursos.button_acceptar) Then
 
-            Dim facAcceptar As FacturaCli = General.AcceptarFacturaClient(id)
-            Return View(facAcceptar)
+            Return View(General.AcceptarFacturaClient(id))
 
         End If
 
         If boton.Equals(Recursos.button_facturar) Then
 
-            Dim facFacturar As FacturaCli = General.FacturarFacturaClient(id)
-            Return View(facFacturar)
+            Return View(General.FacturarFacturaClient(id))
 
         End If
 
