@@ -237,19 +237,15 @@ Public Class General
     Public Shared Function Actualitza(pressupost As Pressupost) As Boolean
         Try
             If (pressupost.PressupostId < 0) Then
-                Dim newPressupost As Pressupost
-                newPressupost = pressupost
-                newPressupost.PressupostId = GetNewIdPressupost()
-                If ctx.CLIENTS.Find(newPressupost.ClientId) Is Nothing Then newPressupost.ClientId = ctx.CLIENTS.Select(Function(c) c.ClientId).FirstOrDefault
-                ctx.PRESSUPOSTOS.Add(newPressupost)
+                pressupost.PressupostId = GetNewIdPressupost()
+                If ctx.CLIENTS.Find(pressupost.ClientId) Is Nothing Then pressupost.ClientId = ctx.CLIENTS.Select(Function(c) c.ClientId).FirstOrDefault
+                ctx.PRESSUPOSTOS.Add(pressupost)
             Else
                 Dim curPressupost As Pressupost
                 curPressupost = ctx.PRESSUPOSTOS.FirstOrDefault(Function(x) x.PressupostId = pressupost.PressupostId)
                 If (curPressupost Is Nothing) Then
-                    Dim newPressupost As Pressupost
-                    newPressupost = pressupost
-                    newPressupost.PressupostId = GetNewIdPressupost()
-                    ctx.PRESSUPOSTOS.Add(newPressupost)
+                    pressupost.PressupostId = GetNewIdPressupost()
+                    ctx.PRESSUPOSTOS.Add(pressupost)
                 Else
                     curPressupost.FromObject(pressupost)
                 End If
@@ -382,18 +378,14 @@ Public Class General
     End Function
     Public Shared Function Actualitza(factura As FacturaCli) As Boolean
         If (factura.FacturaCliId < 0) Then
-            Dim newFactura As FacturaCli
-            newFactura = factura
-            newFactura.FacturaCliId = GetNewIdFactura()
-            ctx.FACTURES_CLI.Add(newFactura)
+            factura.FacturaCliId = GetNewIdFactura()
+            ctx.FACTURES_CLI.Add(factura)
         Else
             Dim curFactura As FacturaCli
             curFactura = ctx.FACTURES_CLI.FirstOrDefault(Function(x) x.FacturaCliId = factura.FacturaCliId)
             If (curFactura Is Nothing) Then
-                Dim newFactura As FacturaCli
-                newFactura = factura
-                newFactura.FacturaCliId = GetNewIdFactura()
-                ctx.FACTURES_CLI.Add(newFactura)
+                factura.FacturaCliId = GetNewIdFactura()
+                ctx.FACTURES_CLI.Add(factura)
             Else
                 curFactura.FromObject(factura)
             End If
@@ -660,22 +652,18 @@ Public Class General
     End Function
     Public Shared Function Actualitza(factura As FacturaPro) As Boolean
         If (factura.FacturaProId < 0) Then
-            Dim newFactura As FacturaPro
-            newFactura = factura
-            newFactura.FacturaProId = GetNewIdFacturaPro()
-            newFactura.Proveidor = If(ctx.PROVEIDORS.Find(newFactura.ProveidorId), ctx.PROVEIDORS.Select(Function(PR) PR).FirstOrDefault())
-            newFactura.ProveidorId = newFactura.Proveidor.ProveidorId
-            ctx.FACTURES_PRO.Add(newFactura)
+            factura.FacturaProId = GetNewIdFacturaPro()
+            factura.Proveidor = If(ctx.PROVEIDORS.Find(factura.ProveidorId), ctx.PROVEIDORS.FirstOrDefault())
+            factura.ProveidorId = factura.Proveidor.ProveidorId
+            ctx.FACTURES_PRO.Add(factura)
         Else
             Dim curFactura As FacturaPro
             curFactura = ctx.FACTURES_PRO.FirstOrDefault(Function(x) x.FacturaProId = factura.FacturaProId)
             If (curFactura Is Nothing) Then
-                Dim newFactura As FacturaPro
-                newFactura = factura
-                newFactura.FacturaProId = GetNewIdFacturaPro()
-                newFactura.Proveidor = If(ctx.PROVEIDORS.Find(newFactura.ProveidorId), ctx.PROVEIDORS.Select(Function(PR) PR).FirstOrDefault())
-                newFactura.ProveidorId = newFactura.Proveidor.ProveidorId
-                ctx.FACTURES_PRO.Add(newFactura)
+                factura.FacturaProId = GetNewIdFacturaPro()
+                factura.Proveidor = If(ctx.PROVEIDORS.Find(factura.ProveidorId), ctx.PROVEIDORS.FirstOrDefault())
+                factura.ProveidorId = factura.Proveidor.ProveidorId
+                ctx.FACTURES_PRO.Add(factura)
             Else
                 curFactura.FromObject(factura)
                 ctx.Entry(curFactura).State = EntityState.Modified
