@@ -239,7 +239,7 @@ Public Class FacturaProController
 
                 If Not P Is Nothing Then
                     General.Actualitza(P) 'potser s'ha modificat alguna cosa abans de facturar-la
-                    General.FacturarFacturaPro(CInt(P.FacturaProId))
+                    General.FacturarFacturaPro(P.FacturaProId)
                     Return RedirectToAction("Details", "FacturaPro", New With {.Id = P.FacturaProId})
                 Else
                     Return View(P)
