@@ -14,7 +14,7 @@ Public Class MigrationInitial
     ''' above. Quote dates are Now minus 15 and minus 2 days, so every run moves them relative to
     ''' that run.
     ''' </summary>
-    Public Shared Sub AddInitialDate(ByVal context As AppGestio.DataLayer.ServiceWCFContext)
+    Public Shared Sub AddInitialData(ByVal context As AppGestio.DataLayer.ServiceWCFContext)
         'Generem el contingut dels diferents articles inicials
         context.ARTICLES.AddOrUpdate(Function(c) c.Nom,
             New Article() With {.ArticleId = 0, .Nom = "Artícle Generic", .Preu = 0, .Unitats = ""},

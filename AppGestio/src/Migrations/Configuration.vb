@@ -13,7 +13,7 @@ Friend NotInheritable Class Configuration
 
     Protected Overrides Sub Seed(ByVal context As AppGestio.DataLayer.ServiceWCFContext)
         ' EF calls Seed after updating to the latest migration, so this load may run repeatedly.
-        MigrationInitial.AddInitialDate(context)
+        MigrationInitial.AddInitialData(context)
     End Sub
 End Class
 
